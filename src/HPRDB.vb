@@ -56,7 +56,7 @@ Friend Module HPRDB
             Try
 
                 Dim ok = cn.CallSQL("UPDATE syspar SET wert='' WHERE code='X'", True, False)
-                If TypeOf ok Is OleDb.OleDbException Then
+                If TypeOf ok Is Common.DbException Then
                     MsgBox("Sie haben keine Schreibrechte auf die Datenbank '" & filePath & "'" & vbCrLf & vbCrLf & "Legen Sie eine neue Datenbank über den Menüpunkt 'Bestand > Neuen Bestand anlegen' an", MsgBoxStyle.Exclamation + MsgBoxStyle.ApplicationModal, "HPR Planungsbaustein")
                 End If
 

@@ -13,6 +13,7 @@ Module GlobalVars
     Friend stufe As String = "", licensString As String = "", noOfLicences As Integer = 0
     Friend crx_lib As String, hpr5Conn, hprhnConn As clsConn, hpr5db2Conn As clsConn
     Friend data_lib As String
+    Friend privConn As clsConn
     Friend DATA_MDB As String, DATA_MDB_RTN As String, DATA_MDB_RT As String
     '---außertafel:
     Friend globRT2005G As Boolean, globRT2018G As Boolean, globRT98Tafel As Boolean
