@@ -1,3 +1,5 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' Answers the message boxes that the program's code shows while a test runs it: each box's text is
 ''' kept in Texts and the box is closed with the answer given (OK by default).
@@ -34,3 +36,73 @@ Friend Class MsgAnswer
         timer.Dispose()
     End Sub
 End Class
+
+''' <summary>
+''' The main window as the program leaves it behind the licence check: a test sets what a licence
+''' would set, then frmBestand_Load's steps after doLizenzPruefung run on a fresh scenario database
+''' and a copy of the sample Bestand in a folder of its own.
+''' </summary>
+Friend Module TestEnv
+    Friend Sub licensed(beamt As Boolean)
+        GlobalVars.glob_Planungsbaustein = True
+        GlobalVars.glob_standard = False
+        GlobalVars.glob_beamt = beamt
+        GlobalVars.glob_haslandesabo = beamt
+        GlobalVars.isDemoLizenz = False
+    End Sub
+
+    ''' <summary>A new folder holding a copy of the sample Bestand as bestand.mdb.</summary>
+    Friend Function newFolder() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "pb" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(dir)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Bestand/bestand.mdb"), Path.Combine(dir, "bestand.mdb"))
+        Return dir
+    End Function
+
+    Friend Function openWindow(Optional beamt As Boolean = True, Optional dir As String = Nothing) As frmBestand
+        providerFactory.AdoNetProvider.register()
+        licensed(beamt)
+        ' the data folder (Daten, ReportsPB) is the test output, as in the development environment
+        Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
+        GlobalVars.isEntwUmgebung = True
+        If dir Is Nothing Then dir = newFolder()
+        Global.Planungsbaustein.My.MySettings.Default.Reload() ' Mono gives empty values on a Reset before the first load
+        Global.Planungsbaustein.My.MySettings.Default.Reset()
+        Global.Planungsbaustein.My.MySettings.Default.SzenarienDB = Path.Combine(dir, "HPR5Planung.mdb")
+        Global.Planungsbaustein.My.MySettings.Default.letzteDatenbank = Path.Combine(dir, "bestand.mdb")
+        Dim f As New frmBestand
+        ' Load runs the licence check, which the stand-in refuses: the test begins behind it
+        Dim load = f.GetType().GetMethod("frmBestand_Load", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        GetType(Form).GetEvent("Load").RemoveEventHandler(f, [Delegate].CreateDelegate(GetType(EventHandler), f, load))
+        For Each name In {"fillGridColumnMandant", "buildStartScreen"}
+            run(f, name)
+        Next
+        PrConst.init()
+        run(f, "start")
+        Return f
+    End Function
+
+    ''' <summary>Calls a private method or handler of the object.</summary>
+    Friend Function run(o As Object, name As String, ParamArray args() As Object) As Object
+        Dim m = o.GetType().GetMethods(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).
+            First(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
+        Try
+            Return m.Invoke(o, args)
+        Catch ex As Reflection.TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    ''' <summary>A private field of the object, such as a control of the window.</summary>
+    Friend Function field(o As Object, name As String) As Object
+        Const flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance
+        Dim p = o.GetType().GetProperty(name, flags) ' a WithEvents control is a property
+        If p IsNot Nothing Then Return p.GetValue(o)
+        Return o.GetType().GetField(name, flags).GetValue(o)
+    End Function
+
+    ''' <summary>Clicks a handler with no sender.</summary>
+    Friend Sub click(o As Object, handler As String)
+        run(o, handler, Nothing, EventArgs.Empty)
+    End Sub
+End Module
