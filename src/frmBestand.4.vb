@@ -16,7 +16,7 @@ Partial Friend Class frmBestand
 
 #Region "Buttons zum anlegen starten"
 
-    Private Sub cmdWCAnlegen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSz1Anlegen.Click
+    Private Sub cmdWCAnlegen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSz1Anlegen.Click, mnuSz1Anlegen.Click
         Try
             screenwait(True)
 
@@ -174,10 +174,10 @@ Partial Friend Class frmBestand
     Private Sub fillPnlSz(ByVal sz As String)
         ' BEA rows include those with a null Recht; mandant is trimmed here, and the save path
         ' trims via fillDT.
-        mdsZugangBEA = New clsMultiDS("select id,sz,anzahl,jahr,geschl,alterX,besoldungsGruppe,laufBahn,famZuschlag,zulage,Recht,personengruppe,betrag,trim(mandant) as mandant from zugang where (Recht is null or Recht='BEA') AND sz='" & sz & "'", "zugang", privConn, False, Nothing, True)
+        mdsZugangBEA = New clsMultiDS("select id,sz,Anzahl,jahr,geschl,alterX,besoldungsGruppe,laufBahn,famZuschlag,zulage,Recht,personengruppe,betrag,trim(mandant) as mandant from zugang where (Recht is null or Recht='BEA') AND sz='" & sz & "'", "zugang", privConn, False, Nothing, True)
         Me.grdPlanungBeamt.DataSource = mdsZugangBEA.DataTable("zugang")
 
-        mdsZugangDyn = New clsMultiDS("select id,sz,anzahl,jahr,geschl,alterX,AR,IR,HR,STG,Recht,personengruppe,trim(mandant) as mandant from zugang where Recht='DYN' AND sz='" & sz & "'", "zugang", privConn, False, Nothing, True)
+        mdsZugangDyn = New clsMultiDS("select id,sz,Anzahl,jahr,geschl,alterX,AR,IR,HR,STG,Recht,personengruppe,trim(mandant) as mandant from zugang where Recht='DYN' AND sz='" & sz & "'", "zugang", privConn, False, Nothing, True)
         Me.grdPlanungDynamik.DataSource = Me.mdsZugangDyn.DataTable("zugang")
 
         Dim mysyspar As Collection = getSysParAllItems(-1, privConn)
@@ -407,7 +407,7 @@ Partial Friend Class frmBestand
                     fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "jahr", Me.colDYNJahr.Name)
                     fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "geschl", Me.colDYNGeschl.Name, "zuGeschl", "M")
                     fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "alterX", Me.colDYNAlter.Name, "zuAlter", "22")
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "AR", Me.colDYNAR.Name)
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "AR", Me.colDYNAR.Name, "0")
                     fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "IR", Me.colDYNIR.Name, "defIR", "100")
                     fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "HR", Me.colDYNHBL.Name, "defHR", "60")
                     fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "STG", Me.colDYNSTG.Name, "defSTG", "0")

@@ -171,7 +171,7 @@ Partial Friend Class frmBestand
 
     End Sub
 	
-	Private Sub cmdBestCaseAnlegen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSZ2Anlegen.Click
+	Private Sub cmdBestCaseAnlegen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSZ2Anlegen.Click, mnuSz2Anlegen.Click
 		Try
 			screenwait(True)
 			
@@ -204,7 +204,7 @@ Partial Friend Class frmBestand
 		End Try
 	End Sub
 	
-	Private Sub cmdRCAnlegen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSz3Anlegen.Click
+	Private Sub cmdRCAnlegen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSz3Anlegen.Click, mnuSz3Anlegen.Click
 		Try
 			screenwait(True)
 			
@@ -391,7 +391,7 @@ Partial Friend Class frmBestand
 		
 		' Pooled OLE DB connections can keep the Jet file open, so they are released and collected
 		' before compacting.
-		OleDb.OleDbConnection.ReleaseObjectPool()
+		If Type.GetType("Mono.Runtime") Is Nothing Then OleDb.OleDbConnection.ReleaseObjectPool() ' Mono has no OLE DB
 		System.GC.Collect()  'MDAC 77916
 		
 		globFrmBestand.screenwait(True)

@@ -12,11 +12,11 @@ Partial Friend Class frmBestand
         With CType(sender.owner.sourcecontrol, DataGridView)
             If .Name = grdPlanungBeamt.Name Then
                 For Each row As DataGridViewRow In .Rows
-                    row.Cells(colPLRecht.Name).Value = "BEA"
+                    If Not row.IsNewRow Then row.Cells(colPLRecht.Name).Value = "BEA" ' Mono cannot set a cell of the new row
                 Next
             Else
                 For Each row As DataGridViewRow In .Rows
-                    row.Cells(colDYNRecht.Name).Value = "DYN"
+                    If Not row.IsNewRow Then row.Cells(colDYNRecht.Name).Value = "DYN" ' Mono cannot set a cell of the new row
                 Next
             End If
             personKopieSource = DirectCast(.DataSource.copy, DataTable)
@@ -131,7 +131,7 @@ Partial Friend Class frmBestand
     Private Sub ctxDeleteMark_Click(sender As Object, e As EventArgs) Handles ctxDeleteMark.Click
         With CType(sender.owner.sourcecontrol, DataGridView)
             For Each row As DataGridViewRow In .SelectedRows
-                .Rows.Remove(row)
+                row.DataBoundItem.Delete() ' what Rows.Remove does in a bound grid on Windows; Mono's leaves the table row
             Next
         End With
     End Sub
@@ -141,11 +141,11 @@ Partial Friend Class frmBestand
         With CType(sender.owner.sourcecontrol, DataGridView)
             If .Name = grdPlanungBeamt.Name Then
                 For Each row As DataGridViewRow In .Rows
-                    row.Cells(colPLRecht.Name).Value = "BEA"
+                    If Not row.IsNewRow Then row.Cells(colPLRecht.Name).Value = "BEA" ' Mono cannot set a cell of the new row
                 Next
             Else
                 For Each row As DataGridViewRow In .Rows
-                    row.Cells(colDYNRecht.Name).Value = "DYN"
+                    If Not row.IsNewRow Then row.Cells(colDYNRecht.Name).Value = "DYN" ' Mono cannot set a cell of the new row
                 Next
             End If
             ' Clone copies only the schema, so the clipboard holds just the selected rows.

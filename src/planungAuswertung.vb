@@ -754,6 +754,7 @@ Module planungAuswertung
                     If dv.Count = 0 Then
                         drRet = dtDSP.NewRow
                         dtDSP.Rows.Add(drRet)
+                        drRet("jahr") = jahr : drRet("mandant") = mandant : drRet("gruppe") = gruppe
                         drRet("wc") = 0
                         drRet("bc") = 0
                         drRet("rc") = 0
@@ -775,6 +776,7 @@ Module planungAuswertung
                     If dv.Count = 0 Then
                         drRet = dtDSP.NewRow
                         dtDSP.Rows.Add(drRet)
+                        drRet("jahr") = jahr : drRet("mandant") = mandant : drRet("gruppe") = gruppe
                         drRet("wc") = 0
                         drRet("bc") = 0
                         drRet("rc") = 0

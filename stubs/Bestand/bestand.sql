@@ -52,7 +52,8 @@ CREATE TABLE prognose (id INTEGER PRIMARY KEY, stichtag DATETIME, gueltig DATETI
   Wert DOUBLE, SQLBestand INTEGER);
 INSERT INTO prognose (stichtag, gueltig, abStichtag, aktive, la, Wert) VALUES ('2025-04-01', '2025-04-01', 0, -1, -1, 3);
 -- Prior valuation: per person and year k = 0..15 after the Stichtag year, Teilwert (twg) and Barwert (bwg)
--- with their increase over the year before (zufTw, zufBw); actives rise, benefit recipients fall.
+-- with their increase over the year before (zufTw, zufBw); actives rise (Teilwert faster each year),
+-- benefit recipients fall and have no increase in the Stichtag year (NULL).
 CREATE TABLE perstw (id INTEGER PRIMARY KEY, persid INTEGER, stichtag DATETIME, AlterAmST INTEGER, isanw BIT,
   twg DOUBLE, bwg DOUBLE, zufTw DOUBLE, zufBw DOUBLE);
 INSERT INTO perstw (persid, stichtag, AlterAmST, isanw, twg, bwg, zufTw, zufBw)
@@ -60,8 +61,8 @@ INSERT INTO perstw (persid, stichtag, AlterAmST, isanw, twg, bwg, zufTw, zufBw)
   p(id, geb, anw, basis) AS (VALUES (1, 1975, -1, 180000), (2, 1985, -1, 60000), (3, 1955, 0, 420000),
     (4, 1978, -1, 150000), (5, 1952, 0, 310000))
   SELECT p.id, (2024 + k.n) || '-12-31', 2024 + k.n - p.geb, p.anw,
-    CASE p.anw WHEN -1 THEN p.basis * (1 + 0.06 * k.n) ELSE p.basis * (1 - 0.05 * k.n) END,
+    CASE p.anw WHEN -1 THEN p.basis * (1 + 0.06 * k.n + 0.002 * k.n * (k.n + 1)) ELSE p.basis * (1 - 0.05 * k.n) END,
     CASE p.anw WHEN -1 THEN p.basis * (1.2 + 0.08 * k.n) ELSE p.basis * (1 - 0.05 * k.n) END,
-    CASE p.anw WHEN -1 THEN p.basis * 0.06 ELSE p.basis * -0.05 END,
-    CASE p.anw WHEN -1 THEN p.basis * 0.08 ELSE p.basis * -0.05 END
+    CASE WHEN p.anw = -1 THEN p.basis * (0.06 + 0.004 * k.n) WHEN k.n > 0 THEN p.basis * -0.05 END,
+    CASE WHEN p.anw = -1 THEN p.basis * 0.08 WHEN k.n > 0 THEN p.basis * -0.05 END
   FROM p, k ORDER BY p.id, k.n;

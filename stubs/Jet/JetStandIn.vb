@@ -2,7 +2,7 @@
 ' which cannot be had here. An ADO.NET provider that hands on to SQLite through Mono.Data.Sqlite: a .mdb
 ' file is a SQLite file. It adds what Jet does and SQLite does not, as far as the program's SQL needs it:
 ' True is -1 and False 0 (in SQL text and in Boolean values written), Year(), Month(), Day(), @@IDENTITY,
-' the column type counter; paths with "\" are opened with "/" where that is the separator.
+' the column types counter and smalldatetime; paths with "\" are opened with "/" where that is the separator.
 Imports System.Data.Common
 Imports System.Globalization
 Imports System.Text.RegularExpressions
@@ -177,6 +177,7 @@ Namespace JetStandIn
                 p = Regex.Replace(p, "\bFalse\b", "0", RegexOptions.IgnoreCase)
                 p = Regex.Replace(p, "@@IDENTITY", "last_insert_rowid()", RegexOptions.IgnoreCase)
                 p = Regex.Replace(p, "\bcounter\b", "integer", RegexOptions.IgnoreCase)
+                p = Regex.Replace(p, "\bsmalldatetime\b", "datetime", RegexOptions.IgnoreCase)
                 parts(i) = p
             Next
             Return String.Concat(parts)

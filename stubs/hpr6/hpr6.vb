@@ -5,7 +5,8 @@ Imports System.IO
 
 Module hpr6
     Function Main(args As String()) As Integer
-        File.AppendAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "hpr6.log"), String.Join(" ", args) & Environment.NewLine)
+        ' started as "dir\hpr6.exe" under Mono, its base directory is the one above: its own path is read with "\" as "/"
+        File.AppendAllText(Path.Combine(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location.Replace("\"c, "/"c)), "hpr6.log"), String.Join(" ", args) & Environment.NewLine)
         Return 0
     End Function
 End Module

@@ -37,6 +37,35 @@ Friend Class MsgAnswer
     End Sub
 End Class
 
+''' <summary>Answers the file dialogs (Open/Save) that the program shows: types the file name and accepts it.</summary>
+Friend Class FileAnswer
+    Implements IDisposable
+    Private ReadOnly fileName As String
+    Private ReadOnly timer As New Timer With {.Interval = 50}
+
+    Friend Sub New(fileName As String)
+        Me.fileName = fileName
+        AddHandler timer.Tick, AddressOf accept
+        timer.Start()
+    End Sub
+
+    Private Sub accept(sender As Object, e As EventArgs)
+        Const flags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If f.GetType().Name = "DialogForm" AndAlso f.Visible AndAlso f.Tag IsNot "answered" Then
+                f.Tag = "answered"
+                Dim d As Object = f.GetType().GetField("owner", flags).GetValue(f)
+                GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(d).Text = fileName
+                GetType(FileDialog).GetField("openSaveButton", flags).GetValue(d).PerformClick()
+            End If
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        timer.Dispose()
+    End Sub
+End Class
+
 ''' <summary>
 ''' The main window as the program leaves it behind the licence check: a test sets what a licence
 ''' would set, then frmBestand_Load's steps after doLizenzPruefung run on a fresh scenario database
@@ -59,7 +88,7 @@ Friend Module TestEnv
         Return dir
     End Function
 
-    Friend Function openWindow(Optional beamt As Boolean = True, Optional dir As String = Nothing) As frmBestand
+    Friend Function openWindow(Optional beamt As Boolean = True, Optional dir As String = Nothing, Optional keepSettings As Boolean = False) As frmBestand
         providerFactory.AdoNetProvider.register()
         licensed(beamt)
         ' the data folder (Daten, ReportsPB) is the test output, as in the development environment
@@ -67,10 +96,16 @@ Friend Module TestEnv
         GlobalVars.isEntwUmgebung = True
         If dir Is Nothing Then dir = newFolder()
         Global.Planungsbaustein.My.MySettings.Default.Reload() ' Mono gives empty values on a Reset before the first load
-        Global.Planungsbaustein.My.MySettings.Default.Reset()
-        Global.Planungsbaustein.My.MySettings.Default.SzenarienDB = Path.Combine(dir, "HPR5Planung.mdb")
-        Global.Planungsbaustein.My.MySettings.Default.letzteDatenbank = Path.Combine(dir, "bestand.mdb")
+        If Not keepSettings Then ' a next start on the same folder keeps what the last one saved
+            Global.Planungsbaustein.My.MySettings.Default.Reset()
+            For Each p As Configuration.SettingsProperty In Global.Planungsbaustein.My.MySettings.Default.Properties ' Mono's Reset keeps saved values
+                Global.Planungsbaustein.My.MySettings.Default(p.Name) = New Configuration.SettingsPropertyValue(p).PropertyValue
+            Next
+            Global.Planungsbaustein.My.MySettings.Default.SzenarienDB = Path.Combine(dir, "HPR5Planung.mdb")
+            Global.Planungsbaustein.My.MySettings.Default.letzteDatenbank = Path.Combine(dir, "bestand.mdb")
+        End If
         Dim f As New frmBestand
+        planungAnlegen.globFrmBestand = f ' as Load sets it before the licence check
         ' Load runs the licence check, which the stand-in refuses: the test begins behind it
         Dim load = f.GetType().GetMethod("frmBestand_Load", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         GetType(Form).GetEvent("Load").RemoveEventHandler(f, [Delegate].CreateDelegate(GetType(EventHandler), f, load))
