@@ -822,10 +822,10 @@ Module planungAuswertung
             ' isanw=-1 selects the rows that addAnzPersonen reaches with isanw=True, and 0 selects
             ' the others. The window covers sti to sti+anzJahre-1, so 2023 and 15 give 2023 to
             ' 2037.
-            mds = New clsMultiDS("select " & ZufAllTW & " ,sum(bwg)as BWG, " & ZufAllBW & " ,sum(zufBw)as zufBW ,stichtag from perstw where isanw=-1 AND year(stichtag) >= " & sti & " AND year(stichtag) < " & (sti + anzJahre) & " AND not zufBW is null " & where & " group by stichtag", "perstw", cn, False, Nothing, True)
+            mds = New clsMultiDS("select " & ZufAllTW & " ,sum(bwg)as BWG, " & ZufAllBW & " ,sum(zufBw)as zufBW ,stichtag from perstw where isanw=-1 AND year(stichtag) >= " & sti & " AND year(stichtag) < " & (sti + anzJahre) & " AND not zufBW is null " & getNotArchivedPersons(cn) & where & " group by stichtag", "perstw", cn, False, Nothing, True)
             Leak = "Aktive"
         Else
-            mds = New clsMultiDS("select " & ZufAllTW & " ,sum(bwg)as BWG, " & ZufAllBW & ",sum(zufBw)as zufBW ,stichtag from perstw where isanw=0 AND year(stichtag) >= " & sti & " AND year(stichtag) < " & (sti + anzJahre) & " AND not zufBW is null " & where & " group by stichtag", "perstw", cn, False, Nothing, True)
+            mds = New clsMultiDS("select " & ZufAllTW & " ,sum(bwg)as BWG, " & ZufAllBW & ",sum(zufBw)as zufBW ,stichtag from perstw where isanw=0 AND year(stichtag) >= " & sti & " AND year(stichtag) < " & (sti + anzJahre) & " AND not zufBW is null " & getNotArchivedPersons(cn) & where & " group by stichtag", "perstw", cn, False, Nothing, True)
             Leak = "LE"
         End If
 

@@ -2,8 +2,9 @@ Imports Planungsbaustein.planungAuswertung
 
 ''' <summary>
 ''' doAuswertung on scenario copies of the sample Bestand (Stichtag 31.12.2024; actives Becker, Schulz
-''' of Mandant 1 and Hoffmann of the archived Mandant 2 with 390000 in all; benefit recipients Wagner
-''' of Mandant 1 and Koch of Mandant 2 with 730000 in all, no increase in the Stichtag year).
+''' of Mandant 1 with 240000 and Hoffmann of the archived Mandant 2; benefit recipients Wagner of
+''' Mandant 1 with 420000 and Koch of Mandant 2, no increase in the Stichtag year). The archived
+''' Mandant's persons are left out.
 ''' </summary>
 Public Class AuswertungTests
 
@@ -33,14 +34,12 @@ Public Class AuswertungTests
             Assert.Equal("", m.AllText)
             Dim rows = ds.Tables("planung").Select("", "jahr")
             Assert.Equal(Enumerable.Range(2025, 14), rows.Select(Function(r) CInt(r("jahr"))))
-            ' 2025: actives 390000 * 0.064, benefit recipients 730000 * -0.05 (addZuf sums all Mandanten, as
-            ' getWhereClause lists them all); s2 doubled, s3 missing
-            Assert.Equal({-11540D, 24960D, -36500D, 1108460D, -23080D, 0D}, vals(rows(0), "bc", "bcAktive", "bcLE", "rstbc", "wc", "rc"))
-            ' heads without the archived Mandant's persons (getNotArchivedPersons)
+            ' 2025: actives 240000 * 0.064, benefit recipients 420000 * -0.05; s2 doubled, s3 missing
+            Assert.Equal({-5640D, 15360D, -21000D, 654360D, -11280D, 0D}, vals(rows(0), "bc", "bcAktive", "bcLE", "rstbc", "wc", "rc"))
             Assert.Equal({2D, 1D, 2D, 1D, 0D, 0D}, vals(rows(0), "bcanzAktive", "bcanzLE", "wcanzAktive", "wcanzLE", "rcanzAktive", "rcanzLE"))
-            ' bc rises by 1560 a year: means over 2025-2029 and 2025-2034; the last rows have none
-            Assert.Equal({-8420D, -4520D, -16840D, 0D}, vals(rows(0), "bc5", "bc10", "wc5", "rc10"))
-            Assert.Equal(-2180D, CDec(rows(4)("bc5")))
+            ' bc rises by 960 a year: means over 2025-2029 and 2025-2034; the last rows have none
+            Assert.Equal({-3720D, -1320D, -7440D, 0D}, vals(rows(0), "bc5", "bc10", "wc5", "rc10"))
+            Assert.Equal(120D, CDec(rows(4)("bc5")))
             Assert.True(rows(5).IsNull("bc5"))
         End Using
     End Sub
@@ -53,8 +52,8 @@ Public Class AuswertungTests
             Dim rows = ds.Tables("planung").Select("", "jahr")
             Assert.Equal(Enumerable.Range(2024, 15), rows.Select(Function(r) CInt(r("jahr"))))
             ' 2024: only the actives' Barwert increase; 2025 with the benefit recipients'
-            Assert.Equal({31200D, 0D, 468000D, 2D, 1D}, vals(rows(0), "bc", "bcLE", "rstbc", "bcanzAktive", "bcanzLE"))
-            Assert.Equal({-5300D, 1192700D}, vals(rows(1), "bc", "rstbc"))
+            Assert.Equal({19200D, 0D, 288000D, 2D, 1D}, vals(rows(0), "bc", "bcLE", "rstbc", "bcanzAktive", "bcanzLE"))
+            Assert.Equal({-1800D, 706200D}, vals(rows(1), "bc", "rstbc"))
             Assert.Equal("", m.AllText)
         End Using
     End Sub
@@ -65,19 +64,18 @@ Public Class AuswertungTests
         Using m As New MsgAnswer, f = openWindow(True, dir)
             Dim db = scenarios(dir, "s1")
             Dim ds = doAuswertung(db, "A", "B", "C", False, 15, False, False, True)
-            Assert.Equal(28, ds.Tables("planung").Rows.Count)
+            Assert.Equal(14, ds.Tables("planung").Rows.Count) ' the archived Mandant has no rows
             Dim r = ds.Tables("planung").Select("jahr=2025", "mandant")
-            Assert.Equal({"1:Stadt Musterstadt", "2:Zweckverband Altstadt"}, r.Select(Function(x) CStr(x("mandant"))))
+            Assert.Equal({"1:Stadt Musterstadt"}, r.Select(Function(x) CStr(x("mandant"))))
             Assert.Equal({-5640D, 2D, 1D}, vals(r(0), "bc", "bcanzAktive", "bcanzLE"))
-            Assert.Equal({-5900D, 0D, 0D}, vals(r(1), "bc", "bcanzAktive", "bcanzLE"))
             ' by group with the Stichtag year: the benefit recipients have heads but no increase in 2024
             ds = doAuswertung(db, "A", "B", "C", True, 15, False, True, False)
             r = ds.Tables("planung").Select("jahr=2024", "gruppe")
             Assert.Equal({"Aktive(r)", "Versorgungsempfänger"}, r.Select(Function(x) CStr(x("gruppe"))))
-            Assert.Equal({23400D, 2D, 0D}, vals(r(0), "bc", "bcanzAktive", "bcanzLE"))
+            Assert.Equal({14400D, 2D, 0D}, vals(r(0), "bc", "bcanzAktive", "bcanzLE"))
             Assert.Equal({0D, 1D}, vals(r(1), "bc", "bcanzLE"))
             ds = doAuswertung(db, "A", "B", "C", False, 15, False, True, True)
-            Assert.Equal(4, ds.Tables("planung").Select("jahr=2025").Length)
+            Assert.Equal(2, ds.Tables("planung").Select("jahr=2025").Length)
             Assert.Equal(-21000D, CDec(ds.Tables("planung").Select("jahr=2025 AND mandant='1:Stadt Musterstadt' AND gruppe='Versorgungsempfänger'")(0)("bc")))
             Assert.Equal("", m.AllText)
         End Using

@@ -36,7 +36,7 @@ Public Class ReportTests
             ' the Stichtag year, 2025 to 2039 (the program asks for 21 years), the same heads and
             ' Teilwerte in all three scenarios
             Assert.Contains(vbCrLf & "2025" & vbTab & vbTab & vbTab & "2" & vbTab & "1" & vbTab & "2" & vbTab & "1" & vbTab & "2" & vbTab & "1" & vbTab &
-                            "1.108.460,00" & vbTab & "1.108.460,00" & vbTab & "1.108.460,00" & vbCrLf, t)
+                            "654.360,00" & vbTab & "654.360,00" & vbTab & "654.360,00" & vbCrLf, t)
             Assert.Contains(vbCrLf & "2039" & vbTab, t)
             Assert.Contains(vbCrLf & "2024" & vbTab & vbTab & vbTab & "2" & vbTab & "1" & vbTab & "2" & vbTab & "1" & vbTab & "2" & vbTab & "1" & vbTab, t)
             click(f, "cmdCRXCancel_Click")
