@@ -51,11 +51,6 @@ Namespace JetStandIn
             Return file
         End Function
 
-        ''' <summary>As OleDbConnection.ReleaseObjectPool: frees pooled connections, so their files are released.</summary>
-        Public Shared Sub ReleaseObjectPool()
-            SqliteConnection.ClearAllPools()
-        End Sub
-
         Public Overrides Property ConnectionString As String
             Get
                 Return connStr
