@@ -391,14 +391,16 @@ Module planungAnlegen
             dtDyn = mds.DataTable("persdyn")
             anzP4 = 1
             For Each drANZ In dtANZ.Rows
-                ' A named mandant that exists takes over plMandantId for this and all later zugang
-                ' rows. If the name is not found, the id from the previous row stays in effect.
+                ' A named mandant that exists gives its id to this row's persons, "PlanungsMandant"
+                ' the planning mandant's. If the name is not found, the previous row's id stays.
                 If (drANZ.Item("mandant") & "") <> "PlanungsMandant" Then
                     s1 = "SELECT id FROM Mandant WHERE MandantName='" & Replace(CStr(drANZ.Item("mandant") & ""), "'", "''") & "'"
                     Dim mds2 As New clsMultiDS(s1, "Mandant", cn, False, Nothing, False)
                     If mds2.DataTable("Mandant").Rows.Count <> 0 Then
                         plMandantId = mds2.DataTable("Mandant").Rows(0).Item("id")
                     End If
+                Else
+                    plMandantId = mds.DataTable("mandant").Rows(0).Item("id")
                 End If
                 anzP1 = CInt(drANZ.Item("anzahl") & "")
                 anzP = anzP1

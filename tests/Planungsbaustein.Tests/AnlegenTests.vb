@@ -24,12 +24,12 @@ Public Class AnlegenTests
         Using m As New MsgAnswer, f = openWindow(True, dir)
             General.hpr6ApplicationPath = AppDomain.CurrentDomain.BaseDirectory
             Dim log = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "hpr6.log")
-            For Each q In {"INSERT INTO zugang (sz, anzahl, jahr, geschl, alterX, besoldungsGruppe, laufBahn, Recht, personengruppe, betrag, mandant) VALUES ('s1', 1, " & Now.Year & ", 'M', 70, 'A12', 'höherer Dienst', 'BEA', 'Versorgungsempfänger', 2500, 'PlanungsMandant')",
-                           "INSERT INTO zugang (sz, anzahl, jahr, geschl, alterX, besoldungsGruppe, laufBahn, Recht, personengruppe, betrag, mandant) VALUES ('s1', 2, " & Now.Year + 1 & ", 'W', 30, 'A09', 'gehobener Dienst ab A09', 'BEA', 'Aktive(r)', 0, 'Stadt Musterstadt')",
+            For Each q In {"INSERT INTO zugang (sz, anzahl, jahr, geschl, alterX, besoldungsGruppe, laufBahn, Recht, personengruppe, betrag, mandant) VALUES ('s1', 2, " & Now.Year + 1 & ", 'W', 30, 'A09', 'gehobener Dienst ab A09', 'BEA', 'Aktive(r)', 0, 'Stadt Musterstadt')",
+                           "INSERT INTO zugang (sz, anzahl, jahr, geschl, alterX, besoldungsGruppe, laufBahn, Recht, personengruppe, betrag, mandant) VALUES ('s1', 1, " & Now.Year & ", 'M', 70, 'A12', 'höherer Dienst', 'BEA', 'Versorgungsempfänger', 2500, 'PlanungsMandant')",
                            "INSERT INTO prognose (sz, gueltig, wert, abStichtag, aktive, la) VALUES ('s1', '2026-03-01', 2.8, 0, -1, -1)"}
                 privConn.CallSQL(q)
             Next
-            run(f, "fillPnlBC") ' the first row for the planning Mandant, the second for a Mandant of the Bestand
+            run(f, "fillPnlBC") ' the first row for a Mandant of the Bestand, the second for the planning Mandant
             field(f, "txtRGZinsVers").Text = "2,5"
             field(f, "txtPlHrWertBeamte").Text = "60"
             field(f, "txtRGAktEndAlter").Text = "63"
@@ -45,10 +45,10 @@ Public Class AnlegenTests
             Assert.Equal(3, dyn.Rows.Count)
             Dim plm = table(cn, "SELECT id FROM mandant WHERE isPlanungsMandant=true")
             Assert.Equal(1, plm.Rows.Count)
-            Assert.Equal({"Versorgungsempfänger", "männlich", plm.Rows(0)("id"), (Now.Year - 70) & "-07-01", "A12"}, {pers.Rows(0)("personengruppe"), pers.Rows(0)("Geschlecht"), pers.Rows(0)("mid"), CDate(pers.Rows(0)("GebDat")).ToString("yyyy-MM-dd"), pers.Rows(0)("Besoldungsgruppe")})
-            Assert.Equal({"weiblich", "1", "weiblich", "1"}, {pers.Rows(1)("Geschlecht"), CStr(pers.Rows(1)("mid")), pers.Rows(2)("Geschlecht"), CStr(pers.Rows(2)("mid"))})
-            Assert.Equal({2500.0, 60.0}, {CDbl(dyn.Rows(0)("ArWert")), CDbl(dyn.Rows(0)("HrWert"))})
-            Assert.Equal(DBNull.Value, dyn.Rows(1)("ArWert"))
+            Assert.Equal({"weiblich", "1", "weiblich", "1"}, {pers.Rows(0)("Geschlecht"), CStr(pers.Rows(0)("mid")), pers.Rows(1)("Geschlecht"), CStr(pers.Rows(1)("mid"))})
+            Assert.Equal({"Versorgungsempfänger", "männlich", plm.Rows(0)("id"), (Now.Year - 70) & "-07-01", "A12"}, {pers.Rows(2)("personengruppe"), pers.Rows(2)("Geschlecht"), pers.Rows(2)("mid"), CDate(pers.Rows(2)("GebDat")).ToString("yyyy-MM-dd"), pers.Rows(2)("Besoldungsgruppe")})
+            Assert.Equal({2500.0, 60.0}, {CDbl(dyn.Rows(2)("ArWert")), CDbl(dyn.Rows(2)("HrWert"))})
+            Assert.Equal(DBNull.Value, dyn.Rows(0)("ArWert"))
             Dim pr = table(cn, "SELECT * FROM prognose")
             Assert.Equal(1, pr.Rows.Count)
             Assert.Equal(2.8, CDbl(pr.Rows(0)("wert")))
