@@ -726,9 +726,8 @@ Module planungAuswertung
                                drStichjahr As DataRow, sz As String, useBW As Boolean,
                                mandant As String, gruppe As String, where As String)
         Dim drRet, dr As DataRow
-        Dim dtd As New DataTable
-        ' An empty table is passed, so the year comes only from the scenario's stichtag syspar
-        ' entry, or else it is 0.
+        ' The year comes from the scenario's stichtag syspar entry, or else from the copy's Stichtag.
+        Dim dtd As DataTable = New clsMultiDS("select Stichtag from RechengrundlagenAllgemein", "RechengrundlagenAllgemein", cn, False, Nothing, True).DataTable("RechengrundlagenAllgemein")
         Dim stichJahr As Integer = getJahrFromStichtag(sz, dtd)
         Dim mandantGruppe As String = ""
         ' mandant has the form "MID:Name"; only the MID before ':' goes into the filter.
@@ -800,11 +799,10 @@ Module planungAuswertung
     Private Sub addZuf(cn As clsConn, dtDSP As DataTable, dtDiag As DataTable, sz As String, drStichtag As DataRow, isAnw As Boolean, useBW As Boolean, mandant As String, gruppe As String, where As String)
         Dim drNew As DataRow
         Dim drNewDiag As DataRow
-        Dim dtd As New DataTable
+        ' The year comes from this scenario's stichtag syspar entry, or else from the copy's Stichtag.
+        Dim dtd As DataTable = New clsMultiDS("select Stichtag from RechengrundlagenAllgemein", "RechengrundlagenAllgemein", cn, False, Nothing, True).DataTable("RechengrundlagenAllgemein")
         Dim dv As DataView = dtDSP.DefaultView
         Dim dvDiag As DataView = dtDiag.DefaultView
-        ' An empty table is passed, so the year comes only from this scenario's stichtag syspar
-        ' entry; without that entry no Return is reached and sti is 0.
         Dim sti As Integer = getJahrFromStichtag(sz, dtd)
         Dim mds As clsMultiDS
         Dim Leak As String

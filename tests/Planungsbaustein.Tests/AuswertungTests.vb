@@ -8,14 +8,13 @@ Imports Planungsbaustein.planungAuswertung
 ''' </summary>
 Public Class AuswertungTests
 
-    ''' <summary>Copies the Bestand to dir/2024/sN_bestand.mdb for the scenarios given; all three
-    ''' Stichtage are saved in the scenario database as the program saves them.</summary>
+    ''' <summary>Copies the Bestand to dir/2024/sN_bestand.mdb for the scenarios given; their Stichtag
+    ''' fields are left empty, as usual.</summary>
     Friend Shared Function scenarios(dir As String, ParamArray sz() As String) As String
         Dim db = Path.Combine(dir, "bestand.mdb")
         Directory.CreateDirectory(Path.Combine(dir, "2024"))
-        For Each s In {"s1", "s2", "s3"}
-            SettingsPlanung.setSysPar("stichtag" & s, "31.12.2024")
-            If sz.Contains(s) Then File.Copy(db, Path.Combine(dir, "2024", s & "_bestand.mdb"))
+        For Each s In sz
+            File.Copy(db, Path.Combine(dir, "2024", s & "_bestand.mdb"))
         Next
         Return db
     End Function

@@ -23,6 +23,9 @@ Public Class ReportTests
         Dim dir = newFolder()
         Using m As New MsgAnswer, f = openWindow(True, dir)
             AuswertungTests.scenarios(dir, "s1", "s2", "s3")
+            For i = 1 To 3 ' the Stichtag typed, as in the Bestand
+                SettingsPlanung.setSysPar("stichtags" & i, "31.12.2024")
+            Next
             choose(f, "Planung: Personen und Rückstellungen", True, False, False, False)
             click(f, "cmdPrint_Click")
             Assert.Equal("", m.AllText)
