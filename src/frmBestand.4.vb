@@ -166,7 +166,7 @@ Partial Friend Class frmBestand
                     Me.dgrPrognose.Rows(I).Cells(cProgAktive.Name).Value = row("aktive")
                     Me.dgrPrognose.Rows(I).Cells(cProgLe.Name).Value = row("la")
                 Next
-                Me.cmbVorhPRognosen.Text = switchVorhPrognosen(getSysPar("vorhPrognosen" & sz, "bleiben"))
+                Me.cmbVorhPRognosen.Text = switchVorhPrognosen(getSysPar("vorhPrognosen" & sz, "L"))
             End With
         Catch ex As Exception
         End Try
@@ -207,7 +207,7 @@ Partial Friend Class frmBestand
         fillPnlPrognose(mdsZugangBEA.DataTable("prognose"), sz)
         ' This repeats the assignment done at the end of fillPnlPrognose and adds the "bleiben"
         ' fallback for an empty result.
-        Me.cmbVorhPRognosen.Text = switchVorhPrognosen(getSysPar("vorhPrognosen" & sz, "bleiben"))
+        Me.cmbVorhPRognosen.Text = switchVorhPrognosen(getSysPar("vorhPrognosen" & sz, "L"))
         If Me.cmbVorhPRognosen.Text = "" Then
             Me.cmbVorhPRognosen.Text = "bleiben"
         End If

@@ -48,6 +48,8 @@ Partial Friend Class frmBestand
 
                     If crow Is Nothing Then
                         crow = dt.NewRow
+                        crow("id") = mds.GetNextSeqAccess("prognose", False)
+                        row.Cells(cPrognoseId.Name).Value = crow("id")
                         dt.Rows.Add(crow)
                     End If
                     crow("sz") = sz

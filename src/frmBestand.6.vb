@@ -20,6 +20,7 @@ Partial Friend Class frmBestand
                 Next
             End If
             personKopieSource = DirectCast(.DataSource.copy, DataTable)
+            personKopieSource.AcceptChanges() ' drops the rows deleted in the grid
         End With
     End Sub
 
@@ -40,9 +41,8 @@ Partial Friend Class frmBestand
                 End If
                 For Each row As DataRow In personKopieSource.Rows
 
-                    ' DataTable.Copy and ImportRow keep each row's RowState. Rows already
-                    ' deleted in the source grid are still in the clipboard table and have to
-                    ' be skipped here.
+                    ' ImportRow keeps each row's RowState, so a deleted row is skipped here;
+                    ' the copy of all rows has dropped the deleted ones already.
                     If row.RowState <> DataRowState.Deleted Then
                         newRow = targetData.NewRow()
                         ' ItemArray brings over every column, including sz. The next step

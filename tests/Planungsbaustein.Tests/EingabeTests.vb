@@ -91,6 +91,23 @@ Public Class EingabeTests
     End Sub
 
     <Fact>
+    Public Sub J3_forecast_increases_saved_twice_are_stored_once_and_an_unsaved_scenario_keeps_them()
+        Using m As New MsgAnswer, f = openWindow()
+            Dim grd = CType(field(f, "dgrPrognose"), DataGridView)
+            Dim i = grd.Rows.Add()
+            grd.Rows(i).Cells("cProgGueltig").Value = "01.03.2026"
+            grd.Rows(i).Cells("cProgProzent").Value = "2,5"
+            field(f, "cmbVorhPRognosen").Text = "gelöscht werden"
+            run(f, "savePlanungsAnnahmen", False)
+            run(f, "savePlanungsAnnahmen", False)
+            Assert.Equal(1L, CLng(privConn.CallSQL("SELECT Count(*) FROM prognose")))
+            CType(field(f, "tabSzenarien"), TabControl).SelectTab(tab(f, "tabWC"))
+            Assert.Equal("bleiben", field(f, "cmbVorhPRognosen").Text)
+            Assert.Equal("", m.AllText)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub J4_context_menu_copies_inserts_and_deletes_rows()
         Using m As New MsgAnswer, f = openWindow()
             Dim ctx = CType(field(f, "ctxPersonenKopieren"), ContextMenuStrip)
@@ -113,12 +130,18 @@ Public Class EingabeTests
             Assert.Equal(4, beaDt.Rows.Count)
             Assert.Equal(1, dynDt.Rows.Count)
             bea.ClearSelection()
-            bea.Rows(3).Selected = True
+            bea.Rows(0).Selected = True
             menuKey(bea)
             Assert.True(field(f, "ctxDeleteMark").Enabled)
             field(f, "ctxDeleteMark").PerformClick()
             ctx.Close()
             Assert.Equal(3, beaDt.DefaultView.Count)
+            menuKey(bea) ' copying all after a stored row was deleted leaves that row out
+            field(f, "ctxPersonenKopie").PerformClick()
+            ctx.Close()
+            menuKey(dyn)
+            Assert.Equal("3 Zeilen in der Beamtenversorgung einfügen", field(f, "ctxPersonenInsert").Text)
+            ctx.Close()
             dyn.ClearSelection()
             dyn.Rows(0).Selected = True
             menuKey(dyn)
