@@ -166,6 +166,7 @@ Partial Friend Class frmBestand
                     Me.dgrPrognose.Rows(I).Cells(cProgAktive.Name).Value = row("aktive")
                     Me.dgrPrognose.Rows(I).Cells(cProgLe.Name).Value = row("la")
                 Next
+                .RefreshEdit() ' Mono's editing cell keeps the empty text of the former new row
                 Me.cmbVorhPRognosen.Text = switchVorhPrognosen(getSysPar("vorhPrognosen" & sz, "L"))
             End With
         Catch ex As Exception

@@ -108,6 +108,20 @@ Public Class EingabeTests
     End Sub
 
     <Fact>
+    Public Sub J3_a_shown_forecast_increase_keeps_its_date_when_the_user_edits_it()
+        Using m As New MsgAnswer, f = openWindow()
+            privConn.CallSQL("INSERT INTO prognose (sz, gueltig, Wert) VALUES ('s1', '2026-03-01', 2.5)")
+            run(f, "fillPnlBC")
+            Dim grd = CType(field(f, "dgrPrognose"), DataGridView)
+            grd.CurrentCell = grd.Rows(0).Cells("cProgProzent")
+            grd.EditingControl.Text = "4"
+            run(f, "savePlanungsAnnahmen", False)
+            Assert.Equal("01.03.2026|4", privConn.CallSQL("SELECT strftime('%d.%m.%Y', gueltig)||'|'||printf('%g', wert) FROM prognose"))
+            Assert.Equal("", m.AllText)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub J4_context_menu_copies_inserts_and_deletes_rows()
         Using m As New MsgAnswer, f = openWindow()
             Dim ctx = CType(field(f, "ctxPersonenKopieren"), ContextMenuStrip)
