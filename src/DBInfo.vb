@@ -37,7 +37,7 @@ Module DBInfo
             Return defaultWert
         End If
         Try
-            Rows = mdsDBInfo.get_DataTable("DBInfo").Select("code='" & name & "'")
+            Rows = mdsDBInfo.get_DataTable("DBInfo").Select("code='" & name.Replace("'", "''") & "'")
             If Rows.Length = 0 Then Return defaultWert
             ' A DBNull in "Wert" makes CStr throw, and the Catch then returns defaultWert.
             Return CStr(Rows(0).Item("Wert"))
@@ -61,7 +61,7 @@ Module DBInfo
             param = param.Trim
             table = mdsDBInfo.get_DataTable("DBInfo")
             dv = table.DefaultView
-            dv.RowFilter = "Code='" & name & "'"
+            dv.RowFilter = "Code='" & name.Replace("'", "''") & "'"
             ' Both the cached table and the database are changed, so later getDBInfo calls see the
             ' value without reloading.
             If dv.Count > 0 Then

@@ -28,7 +28,6 @@ Module ReportDesc
         End If
         If ebene = "DirtyPerson" Or ebene = "NewPerson" Then ebene = "Person"
         If ebene = "" Then ebene = "Bestand"
-        ebene = ""
 
         ' For a non-Access server the list is returned here, and the loop below is never reached.
         If hpr5Conn IsNot Nothing AndAlso hpr5Conn.server <> HPRDB.serverTyp.ACCESS Then
@@ -159,7 +158,7 @@ Module ReportDesc
             End If
             Using s As New IO.StreamWriter("C:\HPRReportsInventar.txt", True, System.Text.Encoding.Default)
                 reportFile = Dir(crx_lib & "\reports\*.rpt")
-                While reportFile IsNot Nothing
+                While reportFile <> ""
                     ' Each line holds the file name, title, keywords and parameter names joined by
                     ' ";". Files without a title get only their name.
                     s.Write(reportFile & ": ")
@@ -211,8 +210,9 @@ Module ReportDesc
         Dim d As String()
 
         ' Collapses the double backslash that appears when path is empty. For example, crx_lib &
-        ' "\" & "" & "\" ends up as crx_lib & "\".
-        Dim reportsDir As String = (crx_lib & "\" & path & "\").Replace("\\", "\")
+        ' "\" & "" & "\" ends up as crx_lib & "\". The first character stays, so a share path
+        ' "\\server\..." keeps its leading backslashes.
+        Dim reportsDir As String = Left(crx_lib, 1) & (Mid(crx_lib, 2) & "\" & path & "\").Replace("\\", "\")
         Dim i As Integer
         Dim _hpr603 As Boolean = False
 
@@ -229,7 +229,7 @@ Module ReportDesc
         If Not IO.Directory.Exists(reportsDir) Then
             Exit Sub
         End If
-        planungAnlegen.globFrmBestand.StatusStripInfo.Text = "Lade Drucklisten..."
+        If planungAnlegen.globFrmBestand IsNot Nothing Then planungAnlegen.globFrmBestand.StatusStripInfo.Text = "Lade Drucklisten..."
         s = IO.Directory.GetFiles(reportsDir, "*.rpt")
         Dim indexLen = reportsDir.Length
         Try
@@ -255,7 +255,7 @@ Module ReportDesc
                     ' paths are compared case-insensitively.
                     For Each a In s
                         'Schaue nach, ob der Report noch da ist.
-                        If String.Compare((reportsDir & myReportsDesc.fileName).Replace("\\", "\"), a, True) = 0 Then
+                        If String.Compare(reportsDir & myReportsDesc.fileName, a, True) = 0 Then
                             gefunden = True
                             Exit For
                         End If
@@ -394,7 +394,7 @@ Module ReportDesc
                     If tarif.ToUpper.IndexOf("HPRSUB") > -1 Then Continue For
                     If myName.IndexOf(tarif.ToLower & ";") > -1 Then Continue For
                     Try
-                        planungAnlegen.globFrmBestand.StatusStripInfo.Text = "Prüfe " & tarif
+                        If planungAnlegen.globFrmBestand IsNot Nothing Then planungAnlegen.globFrmBestand.StatusStripInfo.Text = "Prüfe " & tarif
                         ' Loading each report is slow. Once the list is saved, the next start
                         ' finds these files in the cache and skips loading them.
                         crp.Load(reportsDir & tarif)
@@ -448,7 +448,7 @@ Module ReportDesc
             'Kann schon mal passieren, z.B. wenn Drucken schon ohne angemeldeten Bestand möglich ist.
             MsgBox("Fehler in Zeile 401: " & ex.Message, MsgBoxStyle.Information, "HPR Planungsbaustein")
         End Try
-        planungAnlegen.globFrmBestand.StatusStripInfo.Text = ""
+        If planungAnlegen.globFrmBestand IsNot Nothing Then planungAnlegen.globFrmBestand.StatusStripInfo.Text = ""
 
     End Sub
 

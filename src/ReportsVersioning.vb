@@ -69,7 +69,7 @@ Friend Module ReportsVersioning
         Dim strVersion As String
         Dim idx As Integer
         Dim deltaDir As Integer
-        Dim reportDocument As New CrystalDecisions.CrystalReports.Engine.ReportDocument
+        Using reportDocument As New CrystalDecisions.CrystalReports.Engine.ReportDocument
 
         globFrmBestand.StatusStripInfo.Text = "Lade Drucklisten..."
         ' A trailing separator is needed so that Substring(deltaDir) leaves only the file name.
@@ -117,6 +117,7 @@ Friend Module ReportsVersioning
                 .WriteLine("End Module")
                 globFrmBestand.StatusStripInfo.Text = "FERTIG"
             End With
+        End Using
         End Using
     End Sub
 

@@ -65,8 +65,8 @@ Module rechengrundlagen
     End Function
 
     ''' <summary>
-    ''' If loading fails, the error is swallowed and dtRG and dtRGa keep their previous contents,
-    ''' which may be Nothing.
+    ''' If loading fails, the error is shown and dtRG and dtRGa are Nothing, so the getters return
+    ''' their defaults instead of another database's values.
     ''' </summary>
     Friend Sub rgInit()
         privRowFilter = ""
@@ -79,7 +79,8 @@ Module rechengrundlagen
             dtRG = mdsVorlagen.DataTable("Rechengrundlagen")
             dtRGa = mdsVorlagen.DataTable("RechengrundlagenAllgemein")
         Catch ex As Exception
-
+            mdsVorlagen = Nothing : dtRG = Nothing : dtRGa = Nothing
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "NORRERIO Planungsbaustein")
         End Try
     End Sub
 
@@ -209,12 +210,11 @@ Module rechengrundlagen
     Friend Function getSettetRG(name As String, defaultWert As String) As String
         Dim wert As String = ""
         Try
-            ' When both tables have the column, the method-specific value overwrites the general
-            ' one.
+            ' When both tables have the column, the general value is read, as setSettedRG writes
+            ' only the general row.
             If dtRGa.Columns.Contains(name) Then
                 wert = drRGa(name) & ""
-            End If
-            If dtRG.Columns.Contains(name) Then
+            ElseIf dtRG.Columns.Contains(name) Then
                 If isEntwUmgebung Then
                     If privbewertungsverfahren = "" Then
                         Stop
@@ -323,7 +323,7 @@ Module rechengrundlagen
                         Try
                             mds.Update("RechengrundlagenAllgemein")
                         Catch ex2 As Exception
-                            MsgBox("Fehler in Zeile 427: " & ex.Message, MsgBoxStyle.Exclamation, "NORRERIO Planungsbaustein")
+                            MsgBox("Fehler in Zeile 427: " & ex2.Message, MsgBoxStyle.Exclamation, "NORRERIO Planungsbaustein")
                         End Try
                 End Select
             Next
