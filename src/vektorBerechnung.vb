@@ -80,13 +80,13 @@ Module vektorBerechnung
                     ' Each year adds steigerung * 100 points, so 0.02 gives 102, 104, 106.
                     For i = Year(CDate(zielDatum)) - gebJahr + 1 To Year(bisZiel65) - gebJahr
                         vektor(i, cprozent) = CDbl(vektor(i - 1, cprozent)) + steigerung * 100
-                        vektor(i, cbetrag) = startWert + startWert / steigerung
+                        vektor(i, cbetrag) = startWert * CDbl(vektor(i, cprozent)) / 100
                     Next
 
                     ' After the original target year the percentage stays frozen.
                     For i = Year(bisZiel65) - gebJahr + 1 To 116
                         vektor(i, cprozent) = vektor(i - 1, cprozent)
-                        vektor(i, cbetrag) = startWert + startWert / steigerung
+                        vektor(i, cbetrag) = startWert * CDbl(vektor(i, cprozent)) / 100
                     Next
                 End If
 
@@ -97,7 +97,7 @@ Module vektorBerechnung
     End Function
 
     ''' <summary>
-    ''' Salary-linked vector. The running value starts at startWert and grows linearly by
+    ''' Salary-linked vector. The running percentage starts at 100 and grows linearly by
     ''' steigerungProz * 100 per year, subject to the dynamic waiting period, the count limit and
     ''' the cap. Amounts are written only in the start row and from the second year past the target
     ''' onward.
@@ -123,7 +123,7 @@ Module vektorBerechnung
             vektor(Index, cbetrag) = "0"
         Next
 
-        Dim herzGehalt As Single = startWert      'geht auf 0 weil dynamik gehalt 0 ist
+        Dim herzGehalt As Single = 100
         Index = Year(startDatum) - gebJahr
         ' A start year before the birth year or beyond row 116 yields Nothing instead of an array.
         If Index < 0 OrElse Index > 116 Then Return Nothing
@@ -144,7 +144,7 @@ Module vektorBerechnung
                     If maxAnzahlSteigungen > 0 Then maxAnzahlSteigungen -= 1
                     ' A cap of -1 means no cap.
                     If maxBetrag > -1 Then
-                        If herzGehalt > maxBetrag Then herzGehalt = maxBetrag
+                        If herzGehalt > maxBetrag / startWert * 100 Then herzGehalt = maxBetrag / startWert * 100
                     End If
                 End If
                 vektor(Index, cprozent) = herzGehalt
@@ -156,7 +156,7 @@ Module vektorBerechnung
                         If maxAnzahlSteigungen <> 0 Then herzGehalt += steigerungProz * 100
                         If maxAnzahlSteigungen > 0 Then maxAnzahlSteigungen -= 1
                         If maxBetrag > -1 Then
-                            If herzGehalt > maxBetrag Then herzGehalt = maxBetrag
+                            If herzGehalt > maxBetrag / startWert * 100 Then herzGehalt = maxBetrag / startWert * 100
                         End If
                     End If
                     vektor(Index, cprozent) = herzGehalt
@@ -217,7 +217,7 @@ L0:
     ''' Maps the form texts to the parameters of the routine chosen by cmbDynArt. The cmbDynArt and
     ''' cmbBegrArt texts must match the case labels exactly.
     ''' </summary>
-    Friend Function doComputeBasisVektor(txtSockelbetrag As String, txtStartDatum As Date, privGebDat As Date, txtWartezeit As String, txtDynWartezeit As String, cmbDynArt As String _
+    Friend Function doComputeBasisVektor(txtSockelbetrag As String, ByRef txtStartDatum As Date, privGebDat As Date, txtWartezeit As String, txtDynWartezeit As String, cmbDynArt As String _
             , txtDynBetrag As String, eintrittDatum As Date, zusageDatum As Date, cmbBegrArt As String, txtBegrWert As String, RentenEintrittDatum As Date _
             , privRenteAb As Single, dat65 As Date) As String(,)
 
@@ -287,9 +287,8 @@ L0:
                     If txtBegrWert.Length > 0 Then anzahlSteigerungen = txtBegrWert
                     maxBetrag = -1
                 Case "Begrenzung auf Höchstbetrag"
-                    ' The leading "0" turns an empty text into a cap of 0 rather than no cap;
-                    ' "500" becomes "0500", i.e. 500.
-                    maxBetrag = "0" & txtBegrWert
+                    ' An empty text leaves -1, no cap; "500" becomes "0500", i.e. 500.
+                    If txtBegrWert.Length > 0 Then maxBetrag = "0" & txtBegrWert
                     anzahlSteigerungen = -1
             End Select
         End If

@@ -54,6 +54,9 @@ Public Class VektorTests
     Public Sub salary_linked_grows_by_its_points_each_year()
         Dim v = vektor("Gehaltsabhängig (Steigerung %)", "3")
         Assert.Equal({3.0, 3}, {v(31, 1) - v(30, 1), v(32, 1) - v(31, 1)})
+        ' from 100 at the start; past retirement (row 67 = 211) one more step, then the amount follows
+        Assert.Equal({100.0, 214, 2140}, {Math.Round(v(30, 1), 2), Math.Round(v(69, 1), 2), Math.Round(v(69, 2))})
+        Assert.Equal({106.0, 109, 109}, prozent(vektor("Gehaltsabhängig (Steigerung %)", "3", begrArt:="Begrenzung auf Höchstbetrag", begrWert:="1090"), 32, 33, 34))
         v = vektor("Gehaltsabhängig (Steigerung %)", "3", "1", begrArt:="(maximale) Anzahl Steigerungen", begrWert:="1")
         Assert.Equal({0.0, 0}, {v(30, 1), v(32, 1) - v(31, 1)})
     End Sub
@@ -75,7 +78,9 @@ Public Class VektorTests
         Assert.Equal(Math.Round((#1/1/2020# - #1/1/2015#).TotalDays / (#7/1/2057# - #1/1/2015#).TotalDays * 100, 2), prozent(vektor("m/n-tel ab Zusage", ""), 30)(0))
         Assert.Equal({0.0, Math.Round(365 / (#7/1/2057# - #1/1/2018#).TotalDays * 100, 2)}, prozent(vektor("m/n-tel ab Eintritt", "", eintritt:=#1/1/2018#), 28, 29))
         ' up to 65 only, then the increase in points each year up to retirement
-        Assert.Equal({100.0, 102, 104, 104}, prozent(vektor("m/n-tel bis 65 + Steigerung %", "2"), 65, 66, 67, 68))
+        Dim v = vektor("m/n-tel bis 65 + Steigerung %", "2")
+        Assert.Equal({100.0, 102, 104, 104}, prozent(v, 65, 66, 67, 68))
+        Assert.Equal({1000.0, 1020, 1040, 1040}, {65, 66, 67, 68}.Select(Function(i) Math.Round(v(i, 2))))
     End Sub
 
     <Fact>
