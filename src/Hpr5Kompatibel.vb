@@ -78,7 +78,7 @@ Friend Module Hpr5Kompatibel
                     Dim MD As New clsMultiDS("Select * from Syspar", "Syspar", GlobalVars.hpr5Conn, False, Nothing, False)
                     Dim sysPar As DataTable = MD.get_DataTable("Syspar")
                     For Each dr In sysPar.Rows
-                        If colRGinVorlagen.Contains(dr("wert") & "") Then
+                        If colRGinVorlagen.Contains(dr("code") & "") Then
                             If coll.Contains(dr("code") & "") Then coll.Remove(dr("code"))
 
                             coll.Add(dr("Wert"), dr("Code"))
@@ -98,7 +98,8 @@ Friend Module Hpr5Kompatibel
                         dr("code") = "rente45Dj"
 
                 End Select
-                If colRGinVorlagen.Contains(dr("code")) Then
+                ' The set holds the stored spellings, so the code is checked as it was loaded.
+                If colRGinVorlagen.Contains(dr("code", DataRowVersion.Original)) Then
                     If coll.Contains(dr("code") & "") Then coll.Remove(dr("code"))
 
                     coll.Add(dr("Wert"), dr("Code"))
@@ -249,6 +250,7 @@ Friend Module Hpr5Kompatibel
             SettingsPlanung.setSysParFromRG(names, params)
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation + MsgBoxStyle.ApplicationModal, "HPR Planungsbaustein")
         End Try
     End Sub
 #End Region

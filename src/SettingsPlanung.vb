@@ -30,7 +30,7 @@ Module SettingsPlanung
             Dim key As String
             key = getRegValue("Software\Qualelio Information GmbH\Pensionsrückstellung V.6.5\Application", "PLFirma")
             If key Is Nothing OrElse key = "" Then
-                key = getRegValue("Software\Qualelio Information GmbH\Pensionsrückstellung V.6.5\Application", "PLFirma")
+                key = getRegValue(".DEFAULT\Software\Qualelio Information GmbH\Pensionsrückstellung V.6.5\Application", "PLFirma")
             End If
             Return key
         End Get
@@ -109,7 +109,7 @@ Module SettingsPlanung
                     dsSysParCopy = New clsMultiDS("Select * from Syspar", "Syspar", cn)
                     tbSysParCopy = dsSysParCopy.DataTable("Syspar")
                     For Each dr In tbSysParCopy.Rows
-                        If colRGinVorlagen.Contains(CStr(dr("wert"))) Then
+                        If colRGinVorlagen.Contains(CStr(dr("code"))) Then
                             ' Collection.Add throws on a duplicate key, so an existing entry is
                             ' removed before the template value replaces it.
                             If resCol.Contains(CStr(dr("code"))) Then resCol.Remove(dr("code"))
@@ -177,13 +177,13 @@ weiter:
                 If reg Is Nothing Then
                     ' A missing key is created and then reopened writable, because SetValue needs
                     ' write access.
-                    My.Computer.Registry.CurrentUser.CreateSubKey(subKey)
+                    My.Computer.Registry.CurrentUser.CreateSubKey(subKey).Close()
                     reg = My.Computer.Registry.CurrentUser.OpenSubKey(subKey, True)
                 End If
             ElseIf subKey = ".DEFAULT\Software\Qualelio Information GmbH\Pensionsrückstellung V.6.5\Application" Then
                 reg = My.Computer.Registry.Users.OpenSubKey(subKey, True)
                 If reg Is Nothing Then
-                    My.Computer.Registry.Users.CreateSubKey(subKey)
+                    My.Computer.Registry.Users.CreateSubKey(subKey).Close()
                     reg = My.Computer.Registry.Users.OpenSubKey(subKey, True)
                 End If
             Else
@@ -249,6 +249,7 @@ weiter:
             End If
             ds.Update("Syspar")
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation, "HPR Planungsbaustein")
         End Try
         ' The connection is closed only if it was closed on entry, so the caller's connection
         ' state is kept.
@@ -303,8 +304,8 @@ weiter:
         Dim dv As DataView = Nothing
         Dim codeRGVorlage As String = "RGVorlage"
 
-        ' Only aktVorlage60 rows are loaded, so when none exists the result is the default name.
-        ds = New clsMultiDS("Select * from Syspar where Code='aktVorlage60'", "Syspar", cn)
+        ' aktVorlage60 and RGVorlage rows are loaded; without either the result is the default name.
+        ds = New clsMultiDS("Select * from Syspar where Code='aktVorlage60' or Code='RGVorlage'", "Syspar", cn)
         Try
             Dim dt As DataTable = ds.DataTable("Syspar")
             dv = dt.DefaultView

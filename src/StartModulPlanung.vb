@@ -212,7 +212,7 @@ Module StartModulPlanung
 
             ' Without a ';' the rest of the string is returned.
             ipos = InStr(outstr, ";") - 1
-            If ipos > 0 Then
+            If ipos >= 0 Then
                 parsecommand = Left(outstr, ipos)
 
             Else

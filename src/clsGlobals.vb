@@ -257,13 +257,13 @@ Module General
             If subKey = "Software\Qualelio Information GmbH\Pensionsrückstellung V.6.5\Application" Then
                 reg = My.Computer.Registry.CurrentUser.OpenSubKey(subKey, True)
                 If reg Is Nothing Then
-                    My.Computer.Registry.CurrentUser.CreateSubKey(subKey)
+                    My.Computer.Registry.CurrentUser.CreateSubKey(subKey).Close()
                     reg = My.Computer.Registry.CurrentUser.OpenSubKey(subKey, True)
                 End If
             ElseIf subKey = ".DEFAULT\Software\Qualelio Information GmbH\Pensionsrückstellung V.6.5\Application" Then
                 reg = My.Computer.Registry.Users.OpenSubKey(subKey, True)
                 If reg Is Nothing Then
-                    My.Computer.Registry.Users.CreateSubKey(subKey)
+                    My.Computer.Registry.Users.CreateSubKey(subKey).Close()
                     reg = My.Computer.Registry.Users.OpenSubKey(subKey, True)
                 End If
             Else : Exit Sub

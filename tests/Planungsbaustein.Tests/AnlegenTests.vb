@@ -71,6 +71,8 @@ Public Class AnlegenTests
             privConn.CallSQL("INSERT INTO zugang (sz, anzahl, jahr, geschl, alterX, AR, IR, HR, STG, Recht, personengruppe, mandant) VALUES ('s2', 2, " & Now.Year + 1 & ", 'M', 25, 1200, 100, 60, 0, 'DYN', 'Aktive(r)', 'PlanungsMandant')")
             field(f, "tabSzenarien").SelectedTab = field(f, "tabWC")
             run(f, "fillPnlWC")
+            field(f, "cmbBewertungsVerfahren").Text = "HGB Anwartschaftsbarwertverfahren (PUC)"
+            HPRDB.getAccessConn(Path.Combine(dir, "bestand.mdb")).CallSQL("INSERT INTO syspar (Code, Wert) VALUES ('Mandantenfilter', NULL)") ' a code without a value
             click(f, "cmdBestCaseAnlegen_Click")
             Assert.Equal("", m.AllText)
             Dim cn = copyOf(dir, "s2")
@@ -92,6 +94,8 @@ Public Class AnlegenTests
             field(f, "tabSzenarien").SelectedTab = field(f, "tabRC")
             run(f, "fillPnlRC")
             field(f, "txtRGStichtag").Text = "31.12.2043"
+            field(f, "txtRGZinsVers").Text = "2,5" ' goes to the template that the older code RGVorlage names
+            HPRDB.getAccessConn(Path.Combine(dir, "bestand.mdb")).CallSQL("UPDATE syspar SET Code='RGVorlage' WHERE Code='aktVorlage60'")
             field(f, "chkTechnRentner").Checked = True
             Directory.CreateDirectory(Path.Combine(dir, "2043"))
             File.WriteAllText(Path.Combine(dir, "2043", "s3_bestand.mdb"), "eine ältere Kopie") ' is replaced
@@ -99,6 +103,7 @@ Public Class AnlegenTests
             Assert.Equal("", m.AllText)
             Dim cn = HPRDB.getAccessConn(Path.Combine(dir, "2043", "s3_bestand.mdb"))
             Assert.Equal(New Date(2043, 12, 31), CDate(table(cn, "SELECT Stichtag FROM RechengrundlagenAllgemein").Rows(0)(0)))
+            Assert.Equal(2.5, CDbl(table(cn, "SELECT RechnungsZinsVers FROM Rechengrundlagen WHERE Bewertungsverfahren='HGB Teilwertverfahren'").Rows(0)(0)))
             ' Becker (born 1.7.1975) reaches 67 in 2042, Hoffmann (born 1.9.1978) only in 2045
             Dim gruppe = table(cn, "SELECT personengruppe FROM person WHERE id IN (1, 4) ORDER BY id").Rows
             Assert.Equal({"Versorgungsempfänger", "Aktive(r)"}, {gruppe(0)(0), gruppe(1)(0)})
