@@ -114,7 +114,6 @@ Module planungAnlegen
                     ' stichtag is filled only when the target table has that column.
                     If dt.Columns.Contains("stichtag") Then dr.Item("stichtag") = drTemp.Item("gueltig")
                     dr.Item("gueltig") = drTemp.Item("gueltig")
-                    dr.Item("wert") = drTemp.Item("wert")
                     dr.Item("abStichtag") = drTemp.Item("abStichtag")
                     dr.Item("aktive") = drTemp.Item("aktive")
                     dr.Item("la") = drTemp.Item("la")
@@ -282,6 +281,8 @@ Module planungAnlegen
     Friend Function getSzenarioDBPath(db As String, sz As String) As String
         Dim zs As String = Path.DirectorySeparatorChar
         Dim jahr As Integer = getJahrBestand(db, sz)
+        ' Without a usable year (getJahrBestand has shown its message) there is no path.
+        If jahr = 0 Then Return Nothing
         ' Example: db C:\data\bestand.mdb, year 2024, sz s1 gives C:\data\2024\s1_bestand.mdb.
         getSzenarioDBPath = Path.GetDirectoryName(db) & zs & jahr & zs & sz.ToString & "_" & Path.GetFileName(db)
     End Function
@@ -293,13 +294,16 @@ Module planungAnlegen
         Dim zs As String = Path.DirectorySeparatorChar
         Dim spath As String = getSzenarioDBPath(db, sz)
         Dim dirP As String = Path.GetDirectoryName(spath)
+        If spath Is Nothing Then Return Nothing
         If Not Directory.Exists(dirP) Then Directory.CreateDirectory(dirP)
         Try
-            ' An existing scenario copy is replaced. Delete and copy errors are not reported here;
-            ' a missing file surfaces when the copy is opened below.
+            ' An existing scenario copy is replaced. If it cannot be deleted or copied, the run
+            ' stops with a message instead of using the old copy.
             If File.Exists(spath) Then FileSystem.Kill(spath)
             FileSystem.FileCopy(db, spath)
         Catch ex2 As Exception
+            MsgBox("Fehler beim Kopieren der Datenbank: " & ex2.Message, MsgBoxStyle.Exclamation, "HPR Planungsbaustein")
+            Exit Function
         End Try
         Try
             loginB = New clsLogin("admin", HPRDB.hppw(), "", spath, HPRDB.getProvider(spath), "", False, False)
@@ -410,7 +414,7 @@ Module planungAnlegen
                 recht = CStr(drANZ.Item("recht") & "")
                 If recht = "BEA" Or recht = "" Then
                     persGruppe = "Beamtenversorgung"
-                    laufbahn = CStr(drANZ.Item("laufBahn"))
+                    laufbahn = CStr(drANZ.Item("laufBahn") & "")
                     beso = CStr(drANZ.Item("besoldungsGruppe") & "")
                     famZuschlag = CStr(drANZ.Item("famZuschlag") & "")
                     zulage = CStr(drANZ.Item("zulage") & "")
@@ -575,7 +579,7 @@ Module planungAnlegen
                             drDyn.Item("StgWertArt") = "%"
                             ' This call must come after ArWert is set, because addVektor reads it
                             ' as the start amount. It also needs the module-level colRG loaded at
-                            ' the top of addPersonen, since colRG is cleared after the loop.
+                            ' the top of addPersonen, since colRG is cleared at its end.
                             addVektor(mds, anzP3, drDyn, drPers)
                             ' Only the first row of the vektor template is used. When the template
                             ' is empty, addVektor writes no vector and the Ar dynamics fall back
@@ -646,7 +650,6 @@ Module planungAnlegen
                     anzP4 += 1
                 Next
             Next
-            colRG = Nothing
             mds.Update("person")
             mds.Update("persdyn")
             mds.Update("persVek")
@@ -683,6 +686,7 @@ Module planungAnlegen
                 Next
                 mds.Update("Person")
             End If
+            colRG = Nothing
             Return True
 
         Catch ex As Exception
@@ -723,11 +727,11 @@ Module planungAnlegen
 
 
         Dim renteAbI As Single
-        ' A renteab above 20 counts as an explicit age. Otherwise "G" selects the age from
-        ' getRenteAbmitAnhebung. Any other value, including empty, goes through as it stands.
+        ' A renteab above 20 counts as an explicit age. Otherwise "G" or empty selects the age from
+        ' getRenteAbmitAnhebung. Any other value goes through as it stands.
         If IsNumeric(drPers.Item("renteab")) AndAlso drPers.Item("renteab") > 20 Then
             renteAbI = drPers.Item("renteab")
-        ElseIf SettingsPlanung.getSysPar("renteab", colRG, "") = "G" Then
+        ElseIf SettingsPlanung.getSysPar("renteab", colRG, "") = "G" Or SettingsPlanung.getSysPar("renteab", colRG, "") = "" Then
             renteAbI = getRenteAbmitAnhebung(gebdat)
         Else
             renteAbI = SettingsPlanung.getSysPar("renteab", colRG, "")

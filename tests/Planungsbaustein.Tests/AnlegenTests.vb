@@ -59,6 +59,11 @@ Public Class AnlegenTests
             Assert.Equal({"63", "Hessen"}, {rga("RenteAb"), rga("Bundesland")})
             planungAnlegen.ps1.WaitForExit()
             Assert.Contains("berechne|" & Path.Combine(dir, "2024", "s1_bestand.mdb"), File.ReadAllLines(log))
+            ' a stored row of scenario 2 without Laufbahn, computed from the menu while scenario 1 is shown
+            privConn.CallSQL("INSERT INTO zugang (sz, anzahl, jahr, geschl, alterX, besoldungsGruppe, Recht, personengruppe) VALUES ('s2', 1, " & Now.Year + 1 & ", 'W', 30, 'A09', 'BEA', 'Aktive(r)')")
+            DirectCast(field(f, "mnuSz2Anlegen"), ToolStripMenuItem).PerformClick()
+            Assert.Equal("", m.AllText)
+            Assert.Equal(DBNull.Value, table(copyOf(dir, "s2"), "SELECT Laufbahn FROM person WHERE id > 5").Rows(0)(0))
         End Using
     End Sub
 
@@ -68,6 +73,7 @@ Public Class AnlegenTests
         vektorTemplate(dir)
         Using m As New MsgAnswer, f = openWindow(False, dir)
             General.hpr6ApplicationPath = AppDomain.CurrentDomain.BaseDirectory
+            HPRDB.getAccessConn(Path.Combine(dir, "bestand.mdb")).CallSQL("DELETE FROM syspar WHERE Code='RenteAb'") ' no retirement age: as G
             privConn.CallSQL("INSERT INTO zugang (sz, anzahl, jahr, geschl, alterX, AR, IR, HR, STG, Recht, personengruppe, mandant) VALUES ('s2', 2, " & Now.Year + 1 & ", 'M', 25, 1200, 100, 60, 0, 'DYN', 'Aktive(r)', 'PlanungsMandant')")
             field(f, "tabSzenarien").SelectedTab = field(f, "tabWC")
             run(f, "fillPnlWC")
@@ -102,6 +108,11 @@ Public Class AnlegenTests
             ' Becker (born 1.7.1975) reaches 67 in 2042, Hoffmann (born 1.9.1978) only in 2045
             Dim gruppe = table(cn, "SELECT personengruppe FROM person WHERE id IN (1, 4) ORDER BY id").Rows
             Assert.Equal({"Versorgungsempfänger", "Aktive(r)"}, {gruppe(0)(0), gruppe(1)(0)})
+            ' a Bestand retiring at 63: Hoffmann reaches it in 2041
+            HPRDB.getAccessConn(Path.Combine(dir, "bestand.mdb")).CallSQL("UPDATE syspar SET Wert='63' WHERE Code='RenteAb'")
+            click(f, "cmdRCAnlegen_Click")
+            Assert.Equal("", m.AllText)
+            Assert.Equal("Versorgungsempfänger", table(cn, "SELECT personengruppe FROM person WHERE id=4").Rows(0)(0))
         End Using
     End Sub
 
