@@ -67,9 +67,8 @@ Module planungAuswertung
     End Function
     ''' <summary>
     ''' Maps the column codes bc, wc and rc to s1, s2 and s3, so both forms read the same syspar
-    ''' entry, stichtags1 to stichtags3. A syspar value wins. Otherwise a dt of Nothing gives the
-    ''' previous calendar year, and a filled dt gives the year of its first Stichtag. An empty dt
-    ''' reaches no Return, so the result is 0.
+    ''' entry, stichtags1 to stichtags3. A syspar value wins. Otherwise a dt of Nothing or an empty
+    ''' dt gives the previous calendar year, and a filled dt gives the year of its first Stichtag.
     ''' </summary>
     Private Function getJahrFromStichtag(sz As String, dt As DataTable) As Integer
         If sz = "bc" Then
@@ -98,6 +97,8 @@ Module planungAuswertung
                         Return stichtag.Year
                     End If
 
+                Else
+                    Return Now().Year - 1
                 End If
             End If
         End If
@@ -270,17 +271,25 @@ Module planungAuswertung
         Dim davon As String
         davon = CStr(System.IO.Path.GetDirectoryName(dbBestand)) & slash
         cn = connect(dbBestand)
+        If cn Is Nothing Then
+            MsgBox("Fehler beim Öffnen der Bestandsdaten '" & dbBestand & "'", MsgBoxStyle.Exclamation, "HPR Planungsbaustein")
+            Return Nothing
+        End If
         Dim mds As New clsMultiDS("select Stichtag, Richttafel from RechengrundlagenAllgemein", "RechengrundlagenAllgemein", cn, False, Nothing, True)
         Dim dtAllg As DataTable = mds.DataTable("RechengrundlagenAllgemein")
-        Dim sti As Date = dtAllg.Rows(0)("Stichtag")
-        richttafel = CStr(dtAllg.Rows(0)("Richttafel"))
+        Dim dtBestand As DataTable = dtAllg
+        Dim sti As Date
         If dtAllg.Rows.Count = 0 Then
+            richttafel = ""
             globJahr = Now().Year - 1
         Else
+            sti = dtAllg.Rows(0)("Stichtag")
+            richttafel = CStr(dtAllg.Rows(0)("Richttafel"))
             globJahr = sti.Year
         End If
         ' The s1 file sits in a subfolder named after the Stichtag year. The year comes from the
-        ' stichtags1 syspar entry, or else from the base database's Stichtag.
+        ' stichtags1 syspar entry, or else from the base database's Stichtag, or else it is the
+        ' previous calendar year.
         davon = davon & slash & getJahrFromStichtag("s1", dtAllg) & "\s1_" & System.IO.Path.GetFileName(dbBestand)
         Dim dt As DataTable = ds.Tables("planung")
         Dim dv As DataView = ds.Tables("planung").DefaultView
@@ -301,10 +310,10 @@ Module planungAuswertung
                         mds = New clsMultiDS("select Stichtag from RechengrundlagenAllgemein", "RechengrundlagenAllgemein", cn, False, Nothing, True)
                         dtAllg = mds.DataTable("RechengrundlagenAllgemein")
 
-                        stichtag = dtAllg.Rows(0)("Stichtag")
                         If dtAllg.Rows.Count = 0 Then
                             globJahr = Now().Year - 1
                         Else
+                            stichtag = dtAllg.Rows(0)("Stichtag")
                             globJahr = stichtag.Year
                         End If
                         If showStichJahr Then
@@ -362,9 +371,8 @@ Module planungAuswertung
 
 
         ' Example: C:\Daten\bestand.mdb with year 2023 gives C:\Daten\2023\s2_bestand.mdb. Without
-        ' a stichtags2 syspar entry the year comes from dtAllg, which after the s1 loop holds the
-        ' table read from the s1 database rather than the base one.
-        davon = CStr(System.IO.Path.GetDirectoryName(dbBestand)) & slash & getJahrFromStichtag("s2", dtAllg) & "\s2_" & System.IO.Path.GetFileName(dbBestand)
+        ' a stichtags2 syspar entry the year comes from the base database's Stichtag, as for s1.
+        davon = CStr(System.IO.Path.GetDirectoryName(dbBestand)) & slash & getJahrFromStichtag("s2", dtBestand) & "\s2_" & System.IO.Path.GetFileName(dbBestand)
 
         dt = ds.Tables("planung")
         dv = ds.Tables("planung").DefaultView
@@ -380,10 +388,10 @@ Module planungAuswertung
                         mds = New clsMultiDS("select Stichtag from RechengrundlagenAllgemein", "RechengrundlagenAllgemein", cn, False, Nothing, True)
                         dtAllg = mds.DataTable("RechengrundlagenAllgemein")
 
-                        stichtag = dtAllg.Rows(0)("Stichtag")
                         If dtAllg.Rows.Count = 0 Then
                             globJahr = Now().Year - 1
                         Else
+                            stichtag = dtAllg.Rows(0)("Stichtag")
                             globJahr = stichtag.Year
                         End If
                         If showStichJahr Then
@@ -429,7 +437,7 @@ Module planungAuswertung
                 If flagTW Then flagTW = False
             Next
         End If
-        davon = CStr(System.IO.Path.GetDirectoryName(dbBestand)) & slash & getJahrFromStichtag("s3", dtAllg) & "\s3_" & System.IO.Path.GetFileName(dbBestand)
+        davon = CStr(System.IO.Path.GetDirectoryName(dbBestand)) & slash & getJahrFromStichtag("s3", dtBestand) & "\s3_" & System.IO.Path.GetFileName(dbBestand)
 
         dt = ds.Tables("planung")
         dv = ds.Tables("planung").DefaultView
@@ -445,10 +453,10 @@ Module planungAuswertung
                         mds = New clsMultiDS("select Stichtag from RechengrundlagenAllgemein", "RechengrundlagenAllgemein", cn, False, Nothing, True)
                         dtAllg = mds.DataTable("RechengrundlagenAllgemein")
 
-                        stichtag = dtAllg.Rows(0)("Stichtag")
                         If dtAllg.Rows.Count = 0 Then
                             globJahr = Now().Year - 1
                         Else
+                            stichtag = dtAllg.Rows(0)("Stichtag")
                             globJahr = stichtag.Year
                         End If
 
@@ -571,16 +579,18 @@ Module planungAuswertung
     Private Sub addDurchschnitt(dtDSP As DataTable)
         Dim dv As DataView = dtDSP.DefaultView
         dv.RowFilter = ""
-        ' Sorting is by Jahr only. When results are split by client or group, several rows share a
-        ' year and the window counts rows, not years.
-        dv.Sort = "Jahr"
+        ' Sorting is by client, group and Jahr, so when results are split by client or group each
+        ' client's and group's rows follow one another year by year.
+        dv.Sort = "mandant, gruppe, Jahr"
         Dim x As Integer
         Dim suma10, suma5, wsuma10, wsuma5, bsuma10, bsuma5 As Single
         Try
             ' The averages look forward: row x gets the mean of rows x to x+4 and of rows x to
-            ' x+9. The loop stops at Count-10 so every row it reads exists. With 15 rows only rows
-            ' 0 to 5 get averages, and with fewer than 10 rows none do.
+            ' x+9, when row x+9 belongs to the same client and group. The loop stops at Count-10 so
+            ' every row it reads exists. With 15 rows of a client and group only its first 6 rows
+            ' get averages, and with fewer than 10 rows none do.
             For x = 0 To dv.Count - 10
+                If dv.Item(x)("mandant") & "" <> dv.Item(x + 9)("mandant") & "" OrElse dv.Item(x)("gruppe") & "" <> dv.Item(x + 9)("gruppe") & "" Then Continue For
                 suma5 = dv.Item(x)("rc")
                 suma5 = suma5 + dv.Item(x + 1)("rc")
                 suma5 = suma5 + dv.Item(x + 2)("rc")
@@ -623,6 +633,8 @@ Module planungAuswertung
         Catch ex As Exception
             MsgBox("Fehler in Zeile 367: " & ex.Message, MsgBoxStyle.Information, "HPR Planungsbaustein")
         End Try
+        ' The rows stay in Jahr order for the report.
+        dv.Sort = "Jahr"
     End Sub
 
     ''' <summary>
@@ -749,7 +761,7 @@ Module planungAuswertung
                 Dim stichtag As Date = dr("stichtag")
                 Dim jahr As Integer = stichtag.Year
                 If jahr > stichJahr Or (jahr = stichJahr And drStichjahr IsNot Nothing) Then
-                    dv.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant & "' AND gruppe='" & gruppe & "'"
+                    dv.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant.Replace("'", "''") & "' AND gruppe='" & gruppe.Replace("'", "''") & "'"
                     If dv.Count = 0 Then
                         drRet = dtDSP.NewRow
                         dtDSP.Rows.Add(drRet)
@@ -757,6 +769,11 @@ Module planungAuswertung
                         drRet("wc") = 0
                         drRet("bc") = 0
                         drRet("rc") = 0
+                        ' A later scenario's addZuf adds into these columns as well.
+                        For Each c As String In {"wcLE", "bcLE", "rcLE", "wcAktive", "bcAktive", "rcAktive", "rstwc", "rstbc", "rstrc",
+                                                 "rstwcLE", "rstbcLE", "rstrcLE", "rstwcAktive", "rstbcAktive", "rstrcAktive"}
+                            drRet(c) = 0
+                        Next
                     Else
                         drRet = dv(0).Row
                     End If
@@ -771,7 +788,7 @@ Module planungAuswertung
                 Dim stichtag As Date = dr("stichtag")
                 Dim jahr As Integer = stichtag.Year
                 If jahr > stichJahr Or (jahr = stichJahr And drStichjahr IsNot Nothing) Then
-                    dv.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant & "' AND gruppe='" & gruppe & "'"
+                    dv.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant.Replace("'", "''") & "' AND gruppe='" & gruppe.Replace("'", "''") & "'"
                     If dv.Count = 0 Then
                         drRet = dtDSP.NewRow
                         dtDSP.Rows.Add(drRet)
@@ -779,6 +796,11 @@ Module planungAuswertung
                         drRet("wc") = 0
                         drRet("bc") = 0
                         drRet("rc") = 0
+                        ' A later scenario's addZuf adds into these columns as well.
+                        For Each c As String In {"wcLE", "bcLE", "rcLE", "wcAktive", "bcAktive", "rcAktive", "rstwc", "rstbc", "rstrc",
+                                                 "rstwcLE", "rstbcLE", "rstrcLE", "rstwcAktive", "rstbcAktive", "rstrcAktive"}
+                            drRet(c) = 0
+                        Next
                     Else
                         drRet = dv(0).Row
                     End If
@@ -838,8 +860,8 @@ Module planungAuswertung
             If jahr = sti Then
 
                 If showStichJahr Then
-                    dv.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant & "' AND gruppe='" & gruppe & "'"
-                    dvDiag.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant & "' AND gruppe='" & gruppe & "'"
+                    dv.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant.Replace("'", "''") & "' AND gruppe='" & gruppe.Replace("'", "''") & "'"
+                    dvDiag.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant.Replace("'", "''") & "' AND gruppe='" & gruppe.Replace("'", "''") & "'"
                     ' A new row gets every numeric column set to 0 so the running sums below can
                     ' add to it. The two addZuf calls per scenario (actives and leavers) both add
                     ' into <sz>, and each also adds into <sz>Aktive or <sz>LE.
@@ -914,8 +936,8 @@ Module planungAuswertung
                     drNewDiag("gruppe") = gruppe 'Setzen der Personengruppe
                 End If
             Else
-                dv.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant & "' AND gruppe='" & gruppe & "'"
-                dvDiag.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant & "' AND gruppe='" & gruppe & "'"
+                dv.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant.Replace("'", "''") & "' AND gruppe='" & gruppe.Replace("'", "''") & "'"
+                dvDiag.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant.Replace("'", "''") & "' AND gruppe='" & gruppe.Replace("'", "''") & "'"
                 If dv.Count = 0 Then
                     drNew = dtDSP.NewRow
                     dtDSP.Rows.Add(drNew)

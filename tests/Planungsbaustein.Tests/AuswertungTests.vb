@@ -73,10 +73,40 @@ Public Class AuswertungTests
             Assert.Equal({"Aktive(r)", "Versorgungsempfänger"}, r.Select(Function(x) CStr(x("gruppe"))))
             Assert.Equal({14400D, 2D, 0D}, vals(r(0), "bc", "bcanzAktive", "bcanzLE"))
             Assert.Equal({0D, 1D}, vals(r(1), "bc", "bcanzLE"))
+            ' the means over 2024-2028 stay within each group
+            Assert.Equal({16320D, -16800D}, r.Select(Function(x) CDec(x("bc5"))))
             ds = doAuswertung(db, "A", "B", "C", False, 15, False, True, True)
             Assert.Equal(2, ds.Tables("planung").Select("jahr=2025").Length)
             Assert.Equal(-21000D, CDec(ds.Tables("planung").Select("jahr=2025 AND mandant='1:Stadt Musterstadt' AND gruppe='Versorgungsempfänger'")(0)("bc")))
             Assert.Equal("", m.AllText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Bestand_ohne_Stichtag_Apostroph_Jahr_ohne_Zufuehrung_und_nicht_zu_oeffnen()
+        Dim dir = newFolder()
+        Using m As New MsgAnswer, f = openWindow(True, dir)
+            ' a Bestand without a Stichtag, so its copies lie under the previous year, and a Mandant
+            ' name with an apostrophe
+            Dim db = Path.Combine(dir, "bestand.mdb"), jahr = Now.Year, ordner = Path.Combine(dir, CStr(Now.Year - 1))
+            connect(db).CallSQL("DELETE FROM RechengrundlagenAllgemein")
+            connect(db).CallSQL("UPDATE Mandant SET MandantName='Stadt O''Hara' WHERE id=1")
+            Directory.CreateDirectory(ordner)
+            For Each s In {"s1", "s2", "s3"}
+                File.Copy(db, Path.Combine(ordner, s & "_bestand.mdb"))
+            Next
+            ' s1 has heads but no increase in this year, s2 and s3 have both
+            connect(Path.Combine(ordner, "s1_bestand.mdb")).CallSQL("UPDATE perstw SET zufTw=NULL, zufBw=NULL WHERE year(stichtag)=" & jahr)
+            Dim ds = doAuswertung(db, "A", "B", "C", False, 15, False, False, True)
+            Assert.Equal("", m.AllText)
+            Dim r = ds.Tables("planung").Select("jahr=" & jahr)
+            Assert.Equal({"1:Stadt O'Hara"}, r.Select(Function(x) CStr(x("mandant"))))
+            Assert.Equal({0D, 2D, 2D}, vals(r(0), "bc", "bcanzAktive", "wcanzAktive"))
+            Assert.NotEqual(0D, CDec(r(0)("wc")))
+            Assert.Equal(CDec(r(0)("rc")), CDec(r(0)("wc")))
+            ' a Bestand the program cannot open
+            Assert.Null(doAuswertung(Path.Combine(dir, "bestand.dat"), "A", "B", "C", False, 15, False, False, False))
+            Assert.StartsWith("Fehler beim Öffnen der Bestandsdaten", m.AllText)
         End Using
     End Sub
 
@@ -96,6 +126,13 @@ Public Class AuswertungTests
             Assert.Equal({"HGB Teilwertverfahren", "1,7", "2,5", "2"}, {rg(1)("verfahren"), rg(1)("Rechenzins"), rg(1)("Gehaltstrend"), rg(1)("Rententrend")}.Select(Function(x) CStr(x)))
             Assert.StartsWith("Berechnet unter Verwendung der (c) Richttafeln 2018 G", CStr(rg(1)("heubeckHinweis")))
             Assert.Equal({"s1:3", "s2:3"}, ds.Tables("prognose").Select("", "sz").Select(Function(x) x("sz") & ":" & x("wert")))
+            ' scenario 1 with a Stichtag of its own lies under its year, scenario 2 still under the Bestand's
+            Directory.CreateDirectory(Path.Combine(dir, "2025"))
+            File.Move(Path.Combine(dir, "2024", "s1_bestand.mdb"), Path.Combine(dir, "2025", "s1_bestand.mdb"))
+            connect(Path.Combine(dir, "2025", "s1_bestand.mdb")).CallSQL("UPDATE RechengrundlagenAllgemein SET Stichtag='2025-12-31'")
+            SettingsPlanung.setSysPar("stichtags1", "31.12.2025")
+            ds = doAuswertung(db, "A", "B", "C", False, 15, False, False, False)
+            Assert.Equal({"s1", "s2"}, ds.Tables("RG").Select("", "sz").Select(Function(x) CStr(x("sz"))))
             Assert.Equal("", m.AllText)
         End Using
     End Sub
