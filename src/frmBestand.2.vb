@@ -58,10 +58,10 @@ Partial Friend Class frmBestand
                 My.Settings.frmBestandTop = Top
                 My.Settings.frmBestandLeft = Left
         End Select
-        ' If the database cannot be closed, closing is cancelled and the cursor is reset. The
-        ' values assigned above stay in memory unsaved, because Save is only reached after this
-        ' check.
-        If closeSZDB() = False Then e.Cancel = True : Cursor.Current = Cursors.Default : Exit Sub
+        ' If the database cannot be closed, closing is cancelled, the window is shown again in the
+        ' state it had and the cursor is reset. The values assigned above stay in memory unsaved,
+        ' because Save is only reached after this check.
+        If closeSZDB() = False Then e.Cancel = True : WindowState = My.Settings.windowstate : Visible = True : Cursor.Current = Cursors.Default : Exit Sub
 
         Visible = False
         ' A blank database path keeps the last saved one instead of overwriting it.

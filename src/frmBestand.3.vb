@@ -118,8 +118,10 @@ Partial Friend Class frmBestand
 
             If Not setDatabasesPath(Me) Then
                 Me.Close()
+                Exit Sub
             End If
-            openDatabases()
+            ' openDatabases has said why it failed; nothing below works without the database.
+            If Not openDatabases() Then Exit Sub
             startScreen()
 
             ' Handling Downgrades Landesbesoldung
@@ -351,7 +353,7 @@ Partial Friend Class frmBestand
     End Sub
 
     Private Sub fillCmbReports()
-        Dim letzterBericht As String = ""
+        Dim letzterBericht As String = My.Settings.letzterReport
         Dim jetzigerBericht As String = cmbReports.Text
 
         Dim listeReports As List(Of ReportElement) = ReportVerwaltung.getReports(IO.Path.Combine(getProgramData, "ReportsPB"), "H", True)
@@ -366,13 +368,16 @@ Partial Friend Class frmBestand
         Next
         Try
             If cmbReports.Items.Count > 0 Then
+                ' The last chosen report wins, else the one shown before, else the first one.
                 For Each r As ReportElement In listeReports
-                    If r.Name.Contains(letzterBericht) Then
+                    If r Is Nothing OrElse r.Name Is Nothing OrElse r.Name = "" Then Continue For
+                    If r.Name = letzterBericht Then
                         cmbReports.Text = letzterBericht
+                        Exit For
                     Else
-                        If r.Name.Contains(jetzigerBericht) Then
+                        If r.Name = jetzigerBericht Then
                             cmbReports.Text = jetzigerBericht
-                        Else
+                        ElseIf cmbReports.SelectedIndex = -1 Then
                             cmbReports.SelectedIndex = 0
                         End If
                     End If

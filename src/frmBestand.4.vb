@@ -127,26 +127,27 @@ Partial Friend Class frmBestand
 #End Region
 
     Private Sub cmdDatenbank_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDatenbank.Click
-        Dim ofd As New OpenFileDialog()
-        With ofd
-            .Filter = " NORRERIO Bestand|*.mdb; *.accdb"
-            .Title = "NORRERIO Planungsbaustein   Bestandsdaten für Planung"
-            .CheckFileExists = True
-            .Multiselect = False
-            ' Cancelling leaves the current database path unchanged.
-            If .ShowDialog() = Windows.Forms.DialogResult.Cancel Then
-                Exit Sub
-            End If
-            Dim f As String = .FileName
-        End With 'ofd
+        Using ofd As New OpenFileDialog()
+            With ofd
+                .Filter = " NORRERIO Bestand|*.mdb; *.accdb"
+                .Title = "NORRERIO Planungsbaustein   Bestandsdaten für Planung"
+                .CheckFileExists = True
+                .Multiselect = False
+                ' Cancelling leaves the current database path unchanged.
+                If .ShowDialog() = Windows.Forms.DialogResult.Cancel Then
+                    Exit Sub
+                End If
+                Dim f As String = .FileName
+            End With 'ofd
 
-        txtDatenbank.Text = ofd.FileName
+            txtDatenbank.Text = ofd.FileName
+        End Using
     End Sub
 
 #Region "Subs zum Einlesen der Planungsdaten aus der DB bzw. von User-Eingaben in die DB"
 
     Private Sub fillPnlPrognose(ByVal dtPrognose As DataTable, ByVal sz As String)
-        ' Errors are swallowed, so a failure leaves the grid filled only up to the failing row.
+        ' A failure is shown; the grid stays filled only up to the failing row.
         Try
             With dgrPrognose
                 .Rows.Clear()
@@ -170,6 +171,7 @@ Partial Friend Class frmBestand
                 Me.cmbVorhPRognosen.Text = switchVorhPrognosen(getSysPar("vorhPrognosen" & sz, "L"))
             End With
         Catch ex As Exception
+            MsgBox("Fehler beim Lesen der Prognosen: " & ex.Message, vbOKOnly + vbInformation, "NORRERIO Planungsbaustein")
         End Try
     End Sub
     Private Sub fillPnlSz(ByVal sz As String)
@@ -330,10 +332,11 @@ Partial Friend Class frmBestand
         If recht = "BEA" Then
             ' EndEdit commits a pending cell edit before the grid is read.
             Me.grdPlanungBeamt.EndEdit()
-            ' All entrants of this scenario are deleted first, so the grid content replaces them
-            ' entirely instead of being merged with what was stored.
-            privConn.CallSQL("DELETE FROM zugang where (Recht is null or Recht='BEA') AND sz='" & sz & "'", False, False)
             mdsZugangBEA = New clsMultiDS("select id,sz,anzahl,jahr,geschl,alterX,besoldungsGruppe,laufBahn,famZuschlag,zulage,Recht,personengruppe,betrag,mandant from zugang where (Recht is null or Recht='BEA') AND sz='" & sz & "'", "zugang", privConn, False, Nothing, True)
+            ' All entrants of this scenario are marked deleted first, so the grid content replaces
+            ' them entirely instead of being merged with what was stored. The Update below deletes
+            ' them in one transaction with writing the grid rows, so a failure keeps them stored.
+            For Each stored As DataRow In mdsZugangBEA.DataTable("zugang").Select() : stored.Delete() : Next
 
             For Each grdrow As DataGridViewRow In Me.grdPlanungBeamt.Rows
                 ' Rows with an empty Anzahl cell are skipped; "" & turns Nothing and DBNull into
@@ -341,9 +344,8 @@ Partial Friend Class frmBestand
                 If "" & Me.grdPlanungBeamt.Rows(grdrow.Index).Cells(colPlAnzahl.Name).Value = "" Then
                     'nicht berücksichtigen
                 Else
-                    ' After the delete, the reloaded table normally holds no rows for this
-                    ' scenario, so the Rows.Count test sends each kept grid row to NewRow; the id
-                    ' lookup only matches rows the query still returns.
+                    ' Select leaves out the rows marked deleted above, so the id lookup finds
+                    ' none and each kept grid row goes to NewRow.
                     If Not (Me.grdPlanungBeamt.Rows(grdrow.Index).Cells(Me.colPlID.Name).Value Is System.DBNull.Value) AndAlso Me.grdPlanungBeamt.Rows(grdrow.Index).Cells(Me.colPlID.Name).Value <> 0 AndAlso Not mdsZugangBEA.DataTable("zugang").Rows.Count = 0 Then
                         Dim zugangrows As DataRow() = mdsZugangBEA.DataTable("zugang").Select("id=" & Me.grdPlanungBeamt.Rows(grdrow.Index).Cells(Me.colPlID.Name).Value)
                         If zugangrows.Length <> 0 Then
@@ -376,15 +378,15 @@ Partial Friend Class frmBestand
 
             Next
 
-            ' Only the rows added above are written by this update.
+            ' The stored rows are deleted and the rows added above are written by this update.
             mdsZugangBEA.Update("zugang")
 
         Else
             Me.grdPlanungDynamik.EndEdit()
-            ' This delete also removes rows with a null Recht; BEA rows written by the call before
-            ' it carry "BEA" and so survive.
-            privConn.CallSQL("DELETE FROM zugang where (Recht is null or Recht='DYN') AND sz='" & sz & "'", False, False)
             Dim mdsDYN As New clsMultiDS("select id,sz,anzahl,jahr,geschl,alterX,AR,IR,HR,STG,Recht,personengruppe,mandant from zugang where Recht='DYN' AND sz='" & sz & "'", "zugang", privConn, False, Nothing, True)
+            ' As for BEA, the stored DYN entrants are deleted by the Update below. Rows with a null
+            ' Recht were already replaced by the BEA call before it.
+            For Each stored As DataRow In mdsDYN.DataTable("zugang").Select() : stored.Delete() : Next
 
             For Each grdrow As DataGridViewRow In Me.grdPlanungDynamik.Rows
                 If "" & Me.grdPlanungDynamik.Rows(grdrow.Index).Cells(colDYNAnz.Name).Value = "" Then

@@ -75,9 +75,10 @@ Partial Friend Class frmBestand
             Next
             mds.Update("Prognose")
         Catch ex As Exception
-            MsgBox("Fehler in Zeile 8949: " & ex.Message, MsgBoxStyle.Information, "HPR Planungsbaustein")
+            ' savePlanungsAnnahmen shows the error and reports the save as failed.
+            Throw
         End Try
-        ' This runs even when the save above failed, because the Catch only shows a message.
+        ' This runs only when the save above succeeded.
         SettingsPlanung.setSysPar("vorhPrognosen" & sz.ToString, switchVorhPrognosen(cmbVorhPRognosen.Text))
 	End Sub
 	
@@ -272,7 +273,7 @@ Partial Friend Class frmBestand
 				End If
 			End If
 			
-			' The flag allows this programmatic tab switch, and it is reset right after.
+			' The flag allows this programmatic tab switch, and Finally resets it.
 			alllowTabControlDeselect = True
 			
 			tabControl1.SelectTab(tabCRX)
@@ -280,11 +281,10 @@ Partial Friend Class frmBestand
 			System.Windows.Forms.Application.DoEvents()
 			fillPnlCRX()
 			
-			alllowTabControlDeselect = False
-			
 		Catch ex As Exception
 			MsgBox("Fehler in Zeile 760: " & ex.Message, MsgBoxStyle.Information, "HPR Planungsbaustein")
 		Finally
+			alllowTabControlDeselect = False
 			cmdCRXCancel.Enabled = True
 			screenwait(False)
 		End Try

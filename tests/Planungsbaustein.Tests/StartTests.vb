@@ -24,6 +24,10 @@ Public Class StartTests
             Assert.Equal(18, laender.Count) ' "", Bund and the 16 Länder
             Assert.Contains("Bund", laender.Cast(Of String))
         End Using
+        Dim blocked = Path.Combine(dir, "bestand.mdb") ' a file where the scenario database's folder should be
+        Using m As New MsgAnswer, f = openWindow(True, blocked)
+            Assert.Equal("Das Verzeichnis '" & blocked & "' kann nicht erstellt werden!", m.AllText)
+        End Using
     End Sub
 
     <Fact>
