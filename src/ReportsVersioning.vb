@@ -71,53 +71,53 @@ Friend Module ReportsVersioning
         Dim deltaDir As Integer
         Using reportDocument As New CrystalDecisions.CrystalReports.Engine.ReportDocument
 
-        globFrmBestand.StatusStripInfo.Text = "Lade Drucklisten..."
-        ' A trailing separator is needed so that Substring(deltaDir) leaves only the file name.
-        If Not (reportFilesPath.EndsWith("\") Or reportFilesPath.EndsWith("/")) Then reportFilesPath &= "\"
+            globFrmBestand.StatusStripInfo.Text = "Lade Drucklisten..."
+            ' A trailing separator is needed so that Substring(deltaDir) leaves only the file name.
+            If Not (reportFilesPath.EndsWith("\") Or reportFilesPath.EndsWith("/")) Then reportFilesPath &= "\"
 
-        Dim filesRpt() As String = IO.Directory.GetFiles(reportFilesPath, "*.rpt")
-        deltaDir = reportFilesPath.Length
-        Dim strTmp As String
-        ' The path is relative to the working directory. The file is overwritten and written in
-        ' the system ANSI code page.
-        Using versionWriter As New IO.StreamWriter("../../version.vb", False, System.Text.Encoding.Default)
-            With versionWriter
+            Dim filesRpt() As String = IO.Directory.GetFiles(reportFilesPath, "*.rpt")
+            deltaDir = reportFilesPath.Length
+            Dim strTmp As String
+            ' The path is relative to the working directory. The file is overwritten and written in
+            ' the system ANSI code page.
+            Using versionWriter As New IO.StreamWriter("../../version.vb", False, System.Text.Encoding.Default)
+                With versionWriter
 
-                .WriteLine("Module version")
-                .Write("    Friend reportsVersionen As String = " & Chr(34))
+                    .WriteLine("Module version")
+                    .Write("    Friend reportsVersionen As String = " & Chr(34))
 
-                For idx = 0 To filesRpt.Length - 1
-                    strVersion = filesRpt(idx).Substring(deltaDir)
-                    Application.DoEvents()
-                    ' Files ending in "b.rpt" and names containing "HPRSUB" get no entry.
-                    If Not strVersion.ToLower.EndsWith("b.rpt") Then
+                    For idx = 0 To filesRpt.Length - 1
+                        strVersion = filesRpt(idx).Substring(deltaDir)
                         Application.DoEvents()
-                        If strVersion.ToUpper.IndexOf("HPRSUB") > -1 Then
+                        ' Files ending in "b.rpt" and names containing "HPRSUB" get no entry.
+                        If Not strVersion.ToLower.EndsWith("b.rpt") Then
+                            Application.DoEvents()
+                            If strVersion.ToUpper.IndexOf("HPRSUB") > -1 Then
 
-                        Else
-                            globFrmBestand.StatusStripInfo.Text = "Versioniere " & strVersion
-                            reportDocument.Load(reportFilesPath & strVersion)
-                            Try
-                                strTmp = getReportVersion(reportDocument)
-                                If strTmp <> "" Then
-                                    ' A stamp must not contain ';', ',' or a double quote. These
-                                    ' delimit the entries and the string literal.
-                                    .Write(strVersion.ToUpper & "," & strTmp & ";")
-                                End If
-                            Catch ex As Exception
-                            End Try
+                            Else
+                                globFrmBestand.StatusStripInfo.Text = "Versioniere " & strVersion
+                                reportDocument.Load(reportFilesPath & strVersion)
+                                Try
+                                    strTmp = getReportVersion(reportDocument)
+                                    If strTmp <> "" Then
+                                        ' A stamp must not contain ';', ',' or a double quote. These
+                                        ' delimit the entries and the string literal.
+                                        .Write(strVersion.ToUpper & "," & strTmp & ";")
+                                    End If
+                                Catch ex As Exception
+                                End Try
 
-                            ' Closing lets the same ReportDocument load the next file.
-                            reportDocument.Close()
+                                ' Closing lets the same ReportDocument load the next file.
+                                reportDocument.Close()
+                            End If
                         End If
-                    End If
-                Next
+                    Next
 
-                .WriteLine(Chr(34))
-                .WriteLine("End Module")
-                globFrmBestand.StatusStripInfo.Text = "FERTIG"
-            End With
-        End Using
+                    .WriteLine(Chr(34))
+                    .WriteLine("End Module")
+                    globFrmBestand.StatusStripInfo.Text = "FERTIG"
+                End With
+            End Using
         End Using
     End Sub
 
