@@ -1,9 +1,9 @@
 ''' <summary>
-''' J6, computing a scenario: the scenario copy of the Bestand with its calculation bases, the planned
+''' Computing a scenario: the scenario copy of the Bestand with its calculation bases, the planned
 ''' persons and forecast increases, handed to the valuation program's stand-in.
 ''' </summary>
 Public Class AnlegenTests
-    Friend Shared Function copyOf(dir As String, sz As String) As clsConn
+    Friend Shared Function scenarioConn(dir As String, sz As String) As clsConn
         Return HPRDB.getAccessConn(Path.Combine(dir, "2024", sz & "_bestand.mdb"))
     End Function
 
@@ -19,7 +19,7 @@ Public Class AnlegenTests
     End Function
 
     <Fact>
-    Public Sub J6_Beamte_from_the_menu()
+    Public Sub Beamte_from_the_menu()
         Dim dir = newFolder()
         Using m As New MsgAnswer, f = openWindow(True, dir)
             General.hpr6ApplicationPath = AppDomain.CurrentDomain.BaseDirectory
@@ -38,7 +38,7 @@ Public Class AnlegenTests
             field(f, "cmbVorhPRognosen").Text = "gelöscht werden"
             DirectCast(field(f, "mnuSz1Anlegen"), ToolStripMenuItem).PerformClick()
             Assert.Equal("", m.AllText)
-            Dim cn = copyOf(dir, "s1")
+            Dim cn = scenarioConn(dir, "s1")
             Dim pers = table(cn, "SELECT * FROM person WHERE id > 5 ORDER BY id")
             Dim dyn = table(cn, "SELECT * FROM persdyn WHERE persid > 5 ORDER BY persid")
             Assert.Equal(3, pers.Rows.Count)
@@ -63,12 +63,12 @@ Public Class AnlegenTests
             privConn.CallSQL("INSERT INTO zugang (sz, anzahl, jahr, geschl, alterX, besoldungsGruppe, Recht, personengruppe) VALUES ('s2', 1, " & Now.Year + 1 & ", 'W', 30, 'A09', 'BEA', 'Aktive(r)')")
             DirectCast(field(f, "mnuSz2Anlegen"), ToolStripMenuItem).PerformClick()
             Assert.Equal("", m.AllText)
-            Assert.Equal(DBNull.Value, table(copyOf(dir, "s2"), "SELECT Laufbahn FROM person WHERE id > 5").Rows(0)(0))
+            Assert.Equal(DBNull.Value, table(scenarioConn(dir, "s2"), "SELECT Laufbahn FROM person WHERE id > 5").Rows(0)(0))
         End Using
     End Sub
 
     <Fact>
-    Public Sub J6_Dynamik_persons_get_their_vectors()
+    Public Sub Dynamik_persons_get_their_vectors()
         Dim dir = newFolder()
         vektorTemplate(dir)
         Using m As New MsgAnswer, f = openWindow(False, dir)
@@ -81,7 +81,7 @@ Public Class AnlegenTests
             HPRDB.getAccessConn(Path.Combine(dir, "bestand.mdb")).CallSQL("INSERT INTO syspar (Code, Wert) VALUES ('Mandantenfilter', NULL)") ' a code without a value
             click(f, "cmdBestCaseAnlegen_Click")
             Assert.Equal("", m.AllText)
-            Dim cn = copyOf(dir, "s2")
+            Dim cn = scenarioConn(dir, "s2")
             Dim pers = table(cn, "SELECT * FROM person WHERE id > 5 ORDER BY id")
             Dim dyn = table(cn, "SELECT * FROM persdyn WHERE persid > 5 ORDER BY persid")
             Assert.Equal(2, pers.Rows.Count)
@@ -93,7 +93,7 @@ Public Class AnlegenTests
     End Sub
 
     <Fact>
-    Public Sub J6_technical_pensioners_at_a_later_Stichtag()
+    Public Sub technical_pensioners_at_a_later_Stichtag()
         Dim dir = newFolder()
         Using m As New MsgAnswer, f = openWindow(True, dir)
             General.hpr6ApplicationPath = AppDomain.CurrentDomain.BaseDirectory
@@ -122,7 +122,7 @@ Public Class AnlegenTests
     End Sub
 
     <Fact>
-    Public Sub J6_a_missing_Bestand_gives_its_message()
+    Public Sub a_missing_Bestand_gives_its_message()
         Dim dir = newFolder()
         Using m As New MsgAnswer, f = openWindow(True, dir)
             field(f, "txtDatenbank").Text = Path.Combine(dir, "fehlt.mdb")

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The data layer through the first commit's code: system parameters of the scenario database
+''' The data layer: system parameters of the scenario database
 ''' (SettingsPlanung) and the check of a Bestand (HPRDB.isHPR6ValidDB), on copies of the files that the
 ''' build makes from Daten/*.sql and stubs/Bestand/bestand.sql.
 ''' </summary>

@@ -17,7 +17,7 @@ Public Class EingabeTests
     End Function
 
     <Fact>
-    Public Sub J2_Bestand_from_the_dialog_fills_the_Mandanten_and_a_path_to_no_file_is_cleared()
+    Public Sub Bestand_from_the_dialog_fills_the_Mandanten_and_a_path_to_no_file_is_cleared()
         Dim dir = newFolder(), other = Path.Combine(dir, "zweiter.mdb")
         File.Copy(Path.Combine(dir, "bestand.mdb"), other)
         Using m As New MsgAnswer, f = openWindow(True, dir)
@@ -41,9 +41,9 @@ Public Class EingabeTests
     End Sub
 
     <Fact>
-    Public Sub J3_switching_the_scenario_tab_saves_the_one_left_and_shows_the_chosen_one()
+    Public Sub switching_the_scenario_tab_saves_the_one_left_and_shows_the_chosen_one()
         Using m As New MsgAnswer, f = openWindow()
-            Dim sz = CType(field(f, "tabSzenarien"), TabControl), bea = CType(field(f, "grdPlanungBeamt"), DataGridView)
+            Dim tabs = CType(field(f, "tabSzenarien"), TabControl), bea = CType(field(f, "grdPlanungBeamt"), DataGridView)
             zugang(f, "DYN", 3)
             zugang(f, "BEA", 1)
             bea.Rows(0).Cells("colPlAnzahl").Value = 2
@@ -52,9 +52,9 @@ Public Class EingabeTests
             field(f, "cmbRGBundesLand").Text = "Bayern"
             Assert.Equal("zum Stichtag gültige|Bayern 01.03.2024|Bayern 01.12.2022|Bayern 01.01.2021", items(f, "cmbBesTabelle"))
             field(f, "cmbBesTabelle").Text = "Bayern 01.12.2022"
-            sz.SelectTab(tab(f, "tabWC"))
+            tabs.SelectTab(tab(f, "tabWC"))
             Assert.Equal("", m.AllText)
-            Assert.Same(tab(f, "tabWC"), sz.SelectedTab)
+            Assert.Same(tab(f, "tabWC"), tabs.SelectedTab)
             Assert.Equal("1,5", getSysPar("zinsVerss1"))
             Assert.Equal("2", getSysPar("flWerts1"))
             Assert.Equal("Bayern 01.12.2022", getSysPar("besTabs1"))
@@ -63,7 +63,7 @@ Public Class EingabeTests
             Assert.Equal(0, CType(bea.DataSource, DataTable).Rows.Count)
             Assert.Equal("", field(f, "txtRGZinsVers").Text)
             Assert.Equal(field(f, "txtSzenario2Name").Text, field(f, "lblSzName").Text)
-            sz.SelectTab(tab(f, "tabBC"))
+            tabs.SelectTab(tab(f, "tabBC"))
             Assert.Equal("1,5", field(f, "txtRGZinsVers").Text)
             Assert.Equal("Bayern 01.12.2022", field(f, "cmbBesTabelle").Text)
             Assert.Equal(2, CInt(bea.Rows(0).Cells("colPlAnzahl").Value))
@@ -71,27 +71,27 @@ Public Class EingabeTests
     End Sub
 
     <Fact>
-    Public Sub J3_a_row_without_Anzahl_or_with_an_entry_year_too_late_keeps_the_tab()
+    Public Sub a_row_without_Anzahl_or_with_an_entry_year_too_late_keeps_the_tab()
         Using m As New MsgAnswer, f = openWindow()
-            Dim sz = CType(field(f, "tabSzenarien"), TabControl), grd = CType(field(f, "grdPlanungDynamik"), DataGridView)
+            Dim tabs = CType(field(f, "tabSzenarien"), TabControl), grd = CType(field(f, "grdPlanungDynamik"), DataGridView)
             zugang(f, "DYN", 1)
             zugang(f, "DYN", Nothing)
             grd.ClearSelection()
-            sz.SelectTab(tab(f, "tabRC"))
+            tabs.SelectTab(tab(f, "tabRC"))
             Assert.Equal("Fehler bei der Eingabe: Anzahl Personen fehlt", m.AllText)
             Assert.True(grd.Rows(1).Selected)
-            Assert.Same(tab(f, "tabBC"), sz.SelectedTab)
+            Assert.Same(tab(f, "tabBC"), tabs.SelectedTab)
             grd.Rows(1).Cells("colDYNAnz").Value = 1
             grd.Rows(1).Cells("colDYNJahr").Value = Now.Year + 26
-            sz.SelectTab(tab(f, "tabRC"))
+            tabs.SelectTab(tab(f, "tabRC"))
             Assert.Equal("Fehler bei der Eingabe: Zugangsjahr muss zwischen dem letzen Jahr und den nächsten 25 Jahren liegen", m.Texts(1))
-            Assert.Same(tab(f, "tabBC"), sz.SelectedTab)
+            Assert.Same(tab(f, "tabBC"), tabs.SelectedTab)
             Assert.Equal(0L, CLng(privConn.CallSQL("SELECT Count(*) FROM zugang WHERE anzahl=1 AND jahr>" & Now.Year)))
         End Using
     End Sub
 
     <Fact>
-    Public Sub J3_forecast_increases_saved_twice_are_stored_once_and_an_unsaved_scenario_keeps_them()
+    Public Sub forecast_increases_saved_twice_are_stored_once_and_an_unsaved_scenario_keeps_them()
         Using m As New MsgAnswer, f = openWindow()
             Dim grd = CType(field(f, "dgrPrognose"), DataGridView)
             Dim i = grd.Rows.Add()
@@ -108,7 +108,7 @@ Public Class EingabeTests
     End Sub
 
     <Fact>
-    Public Sub J3_a_shown_forecast_increase_keeps_its_date_when_the_user_edits_it()
+    Public Sub a_shown_forecast_increase_keeps_its_date_when_the_user_edits_it()
         Using m As New MsgAnswer, f = openWindow()
             privConn.CallSQL("INSERT INTO prognose (sz, gueltig, Wert) VALUES ('s1', '2026-03-01', 2.5)")
             run(f, "fillPnlBC")
@@ -122,7 +122,7 @@ Public Class EingabeTests
     End Sub
 
     <Fact>
-    Public Sub J4_context_menu_copies_inserts_and_deletes_rows()
+    Public Sub context_menu_copies_inserts_and_deletes_rows()
         Using m As New MsgAnswer, f = openWindow()
             Dim ctx = CType(field(f, "ctxPersonenKopieren"), ContextMenuStrip)
             Dim bea = CType(field(f, "grdPlanungBeamt"), DataGridView), dyn = CType(field(f, "grdPlanungDynamik"), DataGridView)
@@ -173,7 +173,7 @@ Public Class EingabeTests
     End Sub
 
     <Fact>
-    Public Sub J5_takes_over_another_scenario_and_writes_the_shown_values_into_all_three()
+    Public Sub takes_over_another_scenario_and_writes_the_shown_values_into_all_three()
         Using m As New MsgAnswer, f = openWindow()
             setSysPar("zinsVerss2", "3,1")
             setSysPar("flEndAlters2", "40")
@@ -192,7 +192,7 @@ Public Class EingabeTests
     End Sub
 
     <Fact>
-    Public Sub J12_deletes_the_marked_forecast_increase_or_all()
+    Public Sub deletes_the_marked_forecast_increase_or_all()
         Using m As New MsgAnswer, f = openWindow()
             For Each d In {"2026-01-01", "2027-01-01", "2028-01-01"}
                 privConn.CallSQL("INSERT INTO prognose (sz, gueltig, Wert) VALUES ('s1', '" & d & "', 2)")

@@ -1,5 +1,5 @@
 ''' <summary>
-''' J8 from the main window: the evaluation of the scenario copies shown in the viewer with the chosen
+''' From the main window: the evaluation of the scenario copies shown in the viewer with the chosen
 ''' report and the parameters putReportParams sets.
 ''' </summary>
 Public Class ReportTests
@@ -19,7 +19,7 @@ Public Class ReportTests
     End Sub
 
     <Fact>
-    Public Sub J8_cmdPrint_zeigt_die_drei_Szenarien_mit_Parametern_und_Zurueck()
+    Public Sub cmdPrint_zeigt_die_drei_Szenarien_mit_Parametern_und_Zurueck()
         Dim dir = newFolder()
         Using m As New MsgAnswer, f = openWindow(True, dir)
             AuswertungTests.scenarios(dir, "s1", "s2", "s3")

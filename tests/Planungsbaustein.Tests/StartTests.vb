@@ -1,5 +1,5 @@
 ''' <summary>
-''' J1, the start: the licence check refuses, and behind it the scenario database is set up, brought up to
+''' The start: the licence check refuses, and behind it the scenario database is set up, brought up to
 ''' date and shown in the main window.
 ''' </summary>
 Public Class StartTests
@@ -12,7 +12,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J1_start_copies_the_template_and_fills_the_window()
+    Public Sub start_copies_the_template_and_fills_the_window()
         Dim dir = newFolder()
         Using m As New MsgAnswer, f = openWindow(True, dir)
             Assert.Equal("", m.AllText)
@@ -31,7 +31,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J1_start_brings_the_oldest_schema_up_to_date_and_shows_its_scenarios()
+    Public Sub start_brings_the_oldest_schema_up_to_date_and_shows_its_scenarios()
         Dim dir = newFolder()
         Dim db = Path.Combine(dir, "HPR5Planung.mdb")
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Daten/hpr5Planung.mdb"), db)
@@ -47,13 +47,13 @@ Public Class StartTests
         Next
         Using m As New MsgAnswer, f = openWindow(False, dir)
             Assert.Equal("", m.AllText)
-            Dim up As New clsMultiDS("SELECT * FROM zugang WHERE 1=2", "zugang", privConn)
-            up.Add("SELECT * FROM prognose", "prognose")
-            up.Add("SELECT * FROM vektor", "vektor")
+            Dim schema As New clsMultiDS("SELECT * FROM zugang WHERE 1=2", "zugang", privConn)
+            schema.Add("SELECT * FROM prognose", "prognose")
+            schema.Add("SELECT * FROM vektor", "vektor")
             For Each col In {"Recht", "AR", "IR", "HR", "STG", "personengruppe", "betrag", "mandant"}
-                Assert.True(up.DataTable("zugang").Columns.Contains(col), col)
+                Assert.True(schema.DataTable("zugang").Columns.Contains(col), col)
             Next
-            Dim prognose As DataRow = up.DataTable("prognose").Rows(0)
+            Dim prognose As DataRow = schema.DataTable("prognose").Rows(0)
             Assert.Equal(prognose("stichtag"), prognose("gueltig"))
             Assert.Equal(0, CInt(prognose("abStichtag")))
             Assert.Equal("Ausbau", field(f, "txtSzenario1Name").Text)

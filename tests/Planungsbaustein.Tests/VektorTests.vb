@@ -1,6 +1,6 @@
 ''' <summary>
 ''' The rules of vektorBerechnung.doComputeBasisVektor that the vectors of Dynamik new hires rest on, and
-''' J7: the vector template edited in frmVektor is used by the next Dynamik computation.
+''' the vector template edited in frmVektor is used by the next Dynamik computation.
 ''' Row i of a vector is the birth year + i; column 0 its date, 1 the percentage, 2 the amount.
 ''' Here: born 1.7.1990, start 1.1.2020 (row 30), amount 1000, retirement 1.7.2057 (row 67), 65 on 1.7.2055.
 ''' </summary>
@@ -11,10 +11,10 @@ Public Class VektorTests
         If eintritt = Nothing Then eintritt = #1/1/2020#
         Dim v = vektorBerechnung.doComputeBasisVektor("1000", #1/1/2020#, #7/1/1990#, wartezeit, dynWartezeit, art, dyn, eintritt, #1/1/2015#,
                                                       begrArt, begrWert, #7/1/2057#, 67, #7/1/2055#)
-        Assert.Equal("01.01.2020", v(30, 0))
+        Assert.Equal("01.01.2020", v(30, vektorBerechnung.cjahr))
         Dim r(116, 2) As Double
         For i = 0 To 116
-            r(i, 1) = CDbl(v(i, 1)) : r(i, 2) = CDbl(v(i, 2))
+            r(i, 1) = CDbl(v(i, vektorBerechnung.cprozent)) : r(i, 2) = CDbl(v(i, vektorBerechnung.cbetrag))
         Next
         Return r
     End Function
@@ -84,7 +84,7 @@ Public Class VektorTests
     End Sub
 
     <Fact>
-    Public Sub J7_the_edited_template_is_used_by_the_next_Dynamik_computation()
+    Public Sub the_edited_template_is_used_by_the_next_Dynamik_computation()
         Dim dir = newFolder()
         AnlegenTests.vektorTemplate(dir)
         Using m As New MsgAnswer, f = openWindow(False, dir), edit As New Timer With {.Interval = 50}
@@ -105,7 +105,7 @@ Public Class VektorTests
             run(f, "fillPnlBC")
             click(f, "cmdWCAnlegen_Click")
             Assert.Equal("", m.AllText)
-            Dim cn = AnlegenTests.copyOf(dir, "s1")
+            Dim cn = AnlegenTests.scenarioConn(dir, "s1")
             Dim dyn = AnlegenTests.table(cn, "SELECT * FROM persdyn WHERE persid > 5").Rows(0)
             Assert.Equal({"Steigerung (Prozent)", "3"}, {dyn("ArAnwDynArt"), CStr(dyn("ArAnwDynBetrag"))})
             Dim vek = AnlegenTests.table(cn, "SELECT jahr, wert FROM persVek WHERE persid > 5 AND jahr >= " & Now.Year + 1 & " ORDER BY jahr").Rows

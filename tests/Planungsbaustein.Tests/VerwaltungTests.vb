@@ -8,7 +8,7 @@ Public Class VerwaltungTests
     End Function
 
     <Fact>
-    Public Sub J9_Oeffnen_makes_another_scenario_database_the_open_one()
+    Public Sub Oeffnen_makes_another_scenario_database_the_open_one()
         Dim dir = newFolder(), other = Path.Combine(dir, "zweite.mdb")
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Daten/hpr5Planung.mdb"), other)
         Using m As New MsgAnswer, f = openWindow(True, dir), d As New FileAnswer(other)
@@ -23,7 +23,7 @@ Public Class VerwaltungTests
     End Sub
 
     <Fact>
-    Public Sub J9_Oeffnen_refuses_a_Bestand_and_a_file_without_syspar()
+    Public Sub Oeffnen_refuses_a_Bestand_and_a_file_without_syspar()
         Dim dir = newFolder(), empty = Path.Combine(dir, "leer.mdb")
         File.WriteAllBytes(empty, {})
         Using m As New MsgAnswer, f = openWindow(True, dir)
@@ -42,7 +42,7 @@ Public Class VerwaltungTests
     End Sub
 
     <Fact>
-    Public Sub J10_Sichern_writes_a_compacted_copy_without_locks()
+    Public Sub Sichern_writes_a_compacted_copy_without_locks()
         Dim dir = newFolder(), backup = Path.Combine(dir, "sicherung.mdb")
         Using m As New MsgAnswer, f = openWindow(True, dir), d As New FileAnswer(backup)
             privConn.CallSQL("INSERT INTO Sperren (Datum) VALUES ('2024-05-02')")
@@ -56,7 +56,7 @@ Public Class VerwaltungTests
     End Sub
 
     <Fact>
-    Public Sub J10_Sichern_refuses_the_open_database_as_target()
+    Public Sub Sichern_refuses_the_open_database_as_target()
         Using m As New MsgAnswer(DialogResult.Yes), f = openWindow()
             Dim open As String = privConn.db
             Using d As New FileAnswer(open)
@@ -68,7 +68,7 @@ Public Class VerwaltungTests
     End Sub
 
     <Fact>
-    Public Sub J11_Alle_loeschen_empties_the_scenarios_after_Ja_and_keeps_them_after_Nein()
+    Public Sub Alle_loeschen_empties_the_scenarios_after_Ja_and_keeps_them_after_Nein()
         Using m As New MsgAnswer(DialogResult.No), f = openWindow()
             privConn.CallSQL("INSERT INTO Sperren (Datum) VALUES ('2024-05-02')")
             privConn.CallSQL("INSERT INTO zugang (sz, anzahl, jahr) VALUES ('s1', 3, 2025)")
@@ -90,7 +90,7 @@ Public Class VerwaltungTests
     End Sub
 
     <Fact>
-    Public Sub J13_Beenden_keeps_names_assumptions_window_and_options_for_the_next_start()
+    Public Sub Beenden_keeps_names_assumptions_window_and_options_for_the_next_start()
         Dim dir = newFolder(), other = Path.Combine(dir, "zweit.mdb")
         File.Copy(Path.Combine(dir, "bestand.mdb"), other)
         Dim checks = {"chkShowStichtag", "chkUseBw", "chkMandanten", "chkPersonenGruppen"}, options = checks.Select(Function(c) False).ToArray()
@@ -124,7 +124,7 @@ Public Class VerwaltungTests
     End Sub
 
     <Fact>
-    Public Sub J14_Ctrl_D_shows_the_debug_buttons_that_start_the_valuation_program()
+    Public Sub Ctrl_D_shows_the_debug_buttons_that_start_the_valuation_program()
         Dim log = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "hpr6.log")
         File.Delete(log)
         Using m As New MsgAnswer, f = openWindow()
