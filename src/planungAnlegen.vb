@@ -14,7 +14,7 @@ Module planungAnlegen
         Dim dt As DataTable
         Dim mds As clsMultiDS
         Try
-            Dim p100 As String
+            Dim szStichtag As String
             loginB = New clsLogin("admin", HPRDB.hppw(), "", db, HPRDB.getProvider(db), "", False, False)
             connBestand = loginB.GetConn
             connBestand.Provider = HPRDB.getProvider(db)
@@ -28,10 +28,10 @@ Module planungAnlegen
             End If
             ' A valid scenario Stichtag overrides the year from the database. An empty table gives
             ' the previous calendar year.
-            p100 = SettingsPlanung.getSysPar("stichtag" & sz, "")
-            If (p100 & "") <> "" Then
-                If IsDate(p100) Then
-                    getJahrBestand = CType(p100, DateTime).Year
+            szStichtag = SettingsPlanung.getSysPar("stichtag" & sz, "")
+            If (szStichtag & "") <> "" Then
+                If IsDate(szStichtag) Then
+                    getJahrBestand = CType(szStichtag, DateTime).Year
                 End If
             End If
         Catch ex As Exception
@@ -54,17 +54,17 @@ Module planungAnlegen
             ' The copy's connection is closed first; the valuation program then works on the same
             ' file.
             hpr5Conn.CloseConn()
-            Dim p300 = hpr6ApplicationPath
+            Dim hpr6Path = hpr6ApplicationPath
             With hpr5Conn
                 Select Case sz
                     Case "s1"
                         ' Only ps1 is declared WithEvents, so only scenario s1 raises process
                         ' events here. Any sz other than s1–s3 starts nothing.
-                        ps1 = System.Diagnostics.Process.Start(p300 & "\hpr6.exe", "berechne|" & .db)
+                        ps1 = System.Diagnostics.Process.Start(hpr6Path & "\hpr6.exe", "berechne|" & .db)
                     Case "s2"
-                        ps2 = System.Diagnostics.Process.Start(p300 & "\hpr6.exe", "berechne|" & .db)
+                        ps2 = System.Diagnostics.Process.Start(hpr6Path & "\hpr6.exe", "berechne|" & .db)
                     Case "s3"
-                        ps3 = System.Diagnostics.Process.Start(p300 & "\hpr6.exe", "berechne|" & .db)
+                        ps3 = System.Diagnostics.Process.Start(hpr6Path & "\hpr6.exe", "berechne|" & .db)
                 End Select
             End With
         Catch ex As Exception
@@ -90,7 +90,7 @@ Module planungAnlegen
             If Not glob_beamt Then Return True
             ' Source rows come from the planning settings connection (privConn), while the target
             ' is the scenario copy (cn).
-            mdsTemp = New clsMultiDS("select * from prognose where sz=" & "'" & Replace(sz.ToString, "'", "''") & "'", "prognose", privConn, False, Nothing, False)
+            mdsTemp = New clsMultiDS("select * from prognose where sz=" & "'" & Replace(sz, "'", "''") & "'", "prognose", privConn, False, Nothing, False)
             dtTemp = mdsTemp.DataTable("prognose")
             Application.DoEvents()
             mds = New clsMultiDS("select * from prognose", "Prognose", cn, False, Nothing, False)
@@ -98,7 +98,7 @@ Module planungAnlegen
             dv = dt.DefaultView
             ' With the default "D", all existing forecasts in the copy are deleted. Any other
             ' value keeps them and appends the scenario rows.
-            If SettingsPlanung.getSysPar("vorhPrognosen" & sz.ToString, "D") = "D" Then
+            If SettingsPlanung.getSysPar("vorhPrognosen" & sz, "D") = "D" Then
                 Do While dv.Count > 0
                     dv.Delete(0)
                 Loop
@@ -139,15 +139,12 @@ Module planungAnlegen
     End Sub
     Private Sub setRG(cn As clsConn, sz As String)
         Dim bew As String
-        ' This local colRG hides the module-level field, so setRG never changes the collection
-        ' used by addVektor.
-        Dim colRG, colSysPar As New Collection
-        colSysPar = Hpr5Kompatibel.getSysParAllItems(-1, privConn)
-        bew = SettingsPlanung.getSysPar("bewertungsverfahren" & CStr(sz.ToString), colSysPar, "")
+        Dim colSysPar As Collection = Hpr5Kompatibel.getSysParAllItems(-1, privConn)
+        bew = SettingsPlanung.getSysPar("bewertungsverfahren" & sz, colSysPar, "")
         ' A scenario valuation method is stored as aktVorlage60 in the copy. Without one, the
         ' copy's current template is used.
         If Not bew = "" Then
-            setSyspar("aktVorlage60", bew, cn)
+            setSyspar(SettingsPlanung.codeAktVorlage, bew, cn)
 
         Else
             bew = SettingsPlanung.getAktVorlage(cn)
@@ -159,26 +156,26 @@ Module planungAnlegen
         Dim drRG As DataRow = mds.DataTable("Rechengrundlagen").Rows(0)
         Dim drRGA As DataRow = mds.DataTable("RechengrundlagenAllgemein").Rows(0)
         If isDemoLizenz Then drRGA.Item("Richttafel") = "Demorichttafel"
-        bew = SettingsPlanung.getSysPar("stichtag" & CStr(sz.ToString), colSysPar, "")
+        bew = SettingsPlanung.getSysPar("stichtag" & sz, colSysPar, "")
         If Not bew = "" Then If IsDate(bew) Then drRGA.Item("Stichtag") = bew
-        bew = SettingsPlanung.getSysPar("zinsVers" & CStr(sz.ToString), colSysPar, "")
+        bew = SettingsPlanung.getSysPar("zinsVers" & sz, colSysPar, "")
         ' The interest rate accepts 0, while the trends below need a value above 0. A trend of 0
         ' leaves the template value unchanged.
         If IsNumeric(bew) Then If CDbl(bew) >= 0 Then drRG.Item("RechnungsZinsVers") = bew
-        bew = SettingsPlanung.getSysPar("Gehaltstrend" & CStr(sz.ToString), colSysPar, "0")
+        bew = SettingsPlanung.getSysPar("Gehaltstrend" & sz, colSysPar, "0")
         If IsNumeric(bew) Then If CDbl(bew) > 0 Then drRG.Item("Gehaltstrend") = bew
-        bew = SettingsPlanung.getSysPar("Rententrend" & CStr(sz.ToString), colSysPar, "0")
+        bew = SettingsPlanung.getSysPar("Rententrend" & sz, colSysPar, "0")
         If IsNumeric(bew) Then If CDbl(bew) > 0 Then drRG.Item("Rententrend") = bew
         ' RenteAb accepts a positive number or the letter G in either case; anything else leaves
         ' the template value.
-        If IsNumeric(SettingsPlanung.getSysPar("RGRenteAb" & CStr(sz.ToString), colSysPar, "0")) Then
-            bew = SettingsPlanung.getSysPar("RGRenteAb" & CStr(sz.ToString), colSysPar, "0")
+        If IsNumeric(SettingsPlanung.getSysPar("RGRenteAb" & sz, colSysPar, "0")) Then
+            bew = SettingsPlanung.getSysPar("RGRenteAb" & sz, colSysPar, "0")
             If IsNumeric(bew) Then If CDbl(bew) > 0 Then drRGA.Item("RenteAb") = bew
         Else
-            If SettingsPlanung.getSysPar("RGRenteAb" & CStr(sz.ToString), colSysPar, "0").ToUpper = "G" Then drRGA.Item("RenteAb") = "G"
+            If SettingsPlanung.getSysPar("RGRenteAb" & sz, colSysPar, "0").ToUpper = "G" Then drRGA.Item("RenteAb") = "G"
         End If
         If glob_AltersVerschiebung Then
-            bew = SettingsPlanung.getSysPar("altersVerschiebung" & CStr(sz.ToString), colSysPar, "")
+            bew = SettingsPlanung.getSysPar("altersVerschiebung" & sz, colSysPar, "")
             If bew <> "" Then
             End If
         End If
@@ -186,11 +183,11 @@ Module planungAnlegen
         ' FluktuationVariante.
         bew = SettingsPlanung.getSysPar("FluktuationVariante" & sz, "")
         If bew <> "" Then
-            bew = SettingsPlanung.getSysPar("FluktuationVariante" & CStr(sz.ToString), "Keine")
+            bew = SettingsPlanung.getSysPar("FluktuationVariante" & sz, "Keine")
             If bew <> "" Then drRG.Item("FluktuationVariante") = bew
-            bew = SettingsPlanung.getSysPar("flWert" & CStr(sz.ToString), colSysPar, "")
+            bew = SettingsPlanung.getSysPar("flWert" & sz, colSysPar, "")
             If IsNumeric(bew) Then drRG.Item("flWert") = bew
-            bew = SettingsPlanung.getSysPar("flEndAlter" & CStr(sz.ToString), colSysPar, "")
+            bew = SettingsPlanung.getSysPar("flEndAlter" & sz, colSysPar, "")
             If IsNumeric(bew) Then drRG.Item("flEndAlter") = bew
         End If
         bew = SettingsPlanung.getSysPar("Bundesland" & sz, "")
@@ -212,7 +209,7 @@ Module planungAnlegen
         Dim dt As DataTable = mds.DataTable("rgvorlagen")
         Dim dr As DataRow
         Dim dv As DataView = dt.DefaultView
-        s = CSng("0" & SettingsPlanung.getSysPar("zinsVers" & CStr(sz.ToString), "0"))
+        s = CSng("0" & SettingsPlanung.getSysPar("zinsVers" & sz, "0"))
         If IsNumeric(s) AndAlso s > 0 Then
             dv.RowFilter = "Code='RechnungsZinsVers'"
             If dv.Count > 0 Then
@@ -223,7 +220,7 @@ Module planungAnlegen
                 dt.Rows.Add(dr)
             End If
         End If
-        s = CSng("0" & SettingsPlanung.getSysPar("Gehaltstrend" & CStr(sz.ToString), "0"))
+        s = CSng("0" & SettingsPlanung.getSysPar("Gehaltstrend" & sz, "0"))
         If IsNumeric(s) AndAlso s > 0 Then
             dv.RowFilter = "Code='Gehaltstrent'"
             If dv.Count > 0 Then
@@ -234,7 +231,7 @@ Module planungAnlegen
                 dt.Rows.Add(dr)
             End If
         End If
-        s = CSng("0" & SettingsPlanung.getSysPar("Rententrend" & CStr(sz.ToString), "0"))
+        s = CSng("0" & SettingsPlanung.getSysPar("Rententrend" & sz, "0"))
         If IsNumeric(s) AndAlso s > 0 Then
             dv.RowFilter = "Code='Rententrent'"
             If dv.Count > 0 Then
@@ -246,11 +243,11 @@ Module planungAnlegen
             End If
         End If
         ' Korrektur Renteab
-        If IsNumeric(SettingsPlanung.getSysPar("RGRenteAb" & CStr(sz.ToString), "0")) Then
-            s = CSng(SettingsPlanung.getSysPar("RGRenteAb" & CStr(sz.ToString), "0"))
+        If IsNumeric(SettingsPlanung.getSysPar("RGRenteAb" & sz, "0")) Then
+            s = CSng(SettingsPlanung.getSysPar("RGRenteAb" & sz, "0"))
             If IsNumeric(s) AndAlso s > 0 Then setSysParCN("RenteAb", CStr(s), cn)
         Else
-            If SettingsPlanung.getSysPar("RGRenteAb" & CStr(sz.ToString), "0").ToUpper = "G" Then setSysParCN("RenteAb", "G", cn)
+            If SettingsPlanung.getSysPar("RGRenteAb" & sz, "0").ToUpper = "G" Then setSysParCN("RenteAb", "G", cn)
         End If
         setSysParCN("prognoseSttagHandling", 1, cn)
         mds.Update("rgvorlagen")
@@ -284,14 +281,11 @@ Module planungAnlegen
         ' Without a usable year (getJahrBestand has shown its message) there is no path.
         If jahr = 0 Then Return Nothing
         ' Example: db C:\data\bestand.mdb, year 2024, sz s1 gives C:\data\2024\s1_bestand.mdb.
-        getSzenarioDBPath = Path.GetDirectoryName(db) & zs & jahr & zs & sz.ToString & "_" & Path.GetFileName(db)
+        getSzenarioDBPath = Path.GetDirectoryName(db) & zs & jahr & zs & sz & "_" & Path.GetFileName(db)
     End Function
     Private Function dbKopieren(db As String, sz As String) As clsConn
-        Dim password As String = hppw()
         Dim loginB As clsLogin
         Dim connBestand As clsConn = Nothing
-        Dim connNeu As clsConn
-        Dim zs As String = Path.DirectorySeparatorChar
         Dim spath As String = getSzenarioDBPath(db, sz)
         Dim dirP As String = Path.GetDirectoryName(spath)
         If spath Is Nothing Then Return Nothing
@@ -310,23 +304,22 @@ Module planungAnlegen
             connBestand = loginB.GetConn
             connBestand.Provider = HPRDB.getProvider(spath)
             connBestand.SetConn(loginB.GetConnStr)
-            connNeu = connBestand
         Catch ex As Exception
             MsgBox("Fehler beim Öffnen der Datenbank': " & ex.Message, MsgBoxStyle.Exclamation, "HPR Planungsbaustein")
             ' Returns Nothing, and doAnlegen checks for that before doing anything further.
             Exit Function
         End Try
 
-        Return connNeu
+        Return connBestand
     End Function
     Private Function addPersonen(sz As String, cn As clsConn, technRentner As Boolean) As Boolean
         Dim drDyn, drANZ As DataRow
         Dim mds As clsMultiDS
         Dim anzP As Integer
-        Dim tgt As String = ""
-        Dim GebJ, anzP1 As Integer
+        Dim szRenteAb As String = ""
+        Dim zugangsAlter As Integer
         Dim gesch, laufbahn, beso As String
-        Dim zulage, famZuschlag, posName As String
+        Dim zulage, famZuschlag As String
         Dim recht, persGruppe As String
         Dim drPers As DataRow
         Dim ar, ir, hr, stg As Single
@@ -334,24 +327,23 @@ Module planungAnlegen
         Dim hblSatz As String
         Dim dtDyn, dtPers, dtVek, dtANZ As DataTable
         Dim drVek As DataRow
-        Dim ab As Integer
+        Dim zugangsJahr As Integer
         Dim anzZ As String
-        Dim s1 As String
         Dim renteabI, anfBetrag As Single
-        Dim ab1 As DateTime
-        Dim anzP3 As Long
-        Dim anzP4 As Integer
+        Dim rentenBeginn As DateTime
+        Dim persId As Long
+        Dim lfdNr As Integer
         Try
             colRG = SettingsPlanung.getRechengrundlagenSZDB(cn)
-            mds = New clsMultiDS("select * from zugang where sz=" & "'" & Replace(sz.ToString, "'", "''") & "'", "zugang", privConn, False, Nothing, True)
+            mds = New clsMultiDS("select * from zugang where sz=" & "'" & Replace(sz, "'", "''") & "'", "zugang", privConn, False, Nothing, True)
             dtANZ = mds.DataTable("zugang")
-            If IsNumeric(SettingsPlanung.getSysPar("renteab" & CStr(sz.ToString), "")) Then
-                tgt = SettingsPlanung.getSysPar("renteab" & CStr(sz.ToString), "")
+            If IsNumeric(SettingsPlanung.getSysPar("renteab" & sz, "")) Then
+                szRenteAb = SettingsPlanung.getSysPar("renteab" & sz, "")
                 ' Retirement ages below 60 are dropped, so the person gets an empty RenteAb.
-                If CInt(tgt) < 60 Then tgt = ""
+                If CInt(szRenteAb) < 60 Then szRenteAb = ""
             End If
 
-            anzZ = SettingsPlanung.getSysPar("anzZahlungen" & CStr(sz.ToString), "")
+            anzZ = SettingsPlanung.getSysPar("anzZahlungen" & sz, "")
             If IsNumeric(anzZ) Then
                 ' A value of 1 is kept, values below 12 are cleared, and values of 12 or more are
                 ' kept. For example, 4 becomes empty.
@@ -360,7 +352,7 @@ Module planungAnlegen
                     anzZ = ""
                 End If
             End If
-            hblSatz = SettingsPlanung.getSysPar("hblSatz" & CStr(sz.ToString), "")
+            hblSatz = SettingsPlanung.getSysPar("hblSatz" & sz, "")
             If IsNumeric(hblSatz) Then
                 ' Rates below 55 are dropped, and HrWert then receives the screenToDb form of an
                 ' empty string.
@@ -393,31 +385,29 @@ Module planungAnlegen
             mds.Add("select * from persVek where 1=2", "persVek", False, Nothing, False)
             dtPers = mds.DataTable("person")
             dtDyn = mds.DataTable("persdyn")
-            anzP4 = 1
+            lfdNr = 1
             For Each drANZ In dtANZ.Rows
                 ' A named mandant that exists gives its id to this row's persons, "PlanungsMandant"
                 ' the planning mandant's. If the name is not found, the previous row's id stays.
                 If (drANZ.Item("mandant") & "") <> "PlanungsMandant" Then
-                    s1 = "SELECT id FROM Mandant WHERE MandantName='" & Replace(CStr(drANZ.Item("mandant") & ""), "'", "''") & "'"
-                    Dim mds2 As New clsMultiDS(s1, "Mandant", cn, False, Nothing, False)
+                    Dim mds2 As New clsMultiDS("SELECT id FROM Mandant WHERE MandantName='" & Replace(drANZ.Item("mandant") & "", "'", "''") & "'", "Mandant", cn, False, Nothing, False)
                     If mds2.DataTable("Mandant").Rows.Count <> 0 Then
                         plMandantId = mds2.DataTable("Mandant").Rows(0).Item("id")
                     End If
                 Else
                     plMandantId = mds.DataTable("mandant").Rows(0).Item("id")
                 End If
-                anzP1 = CInt(drANZ.Item("anzahl") & "")
-                anzP = anzP1
-                ab = CInt(drANZ.Item("jahr") & "")
-                gesch = CStr(drANZ.Item("geschl") & "")
-                GebJ = CInt(drANZ.Item("alterX") & "")
-                recht = CStr(drANZ.Item("recht") & "")
+                anzP = CInt(drANZ.Item("anzahl") & "")
+                zugangsJahr = CInt(drANZ.Item("jahr") & "")
+                gesch = drANZ.Item("geschl") & ""
+                zugangsAlter = CInt(drANZ.Item("alterX") & "")
+                recht = drANZ.Item("recht") & ""
                 If recht = "BEA" Or recht = "" Then
                     persGruppe = "Beamtenversorgung"
-                    laufbahn = CStr(drANZ.Item("laufBahn") & "")
-                    beso = CStr(drANZ.Item("besoldungsGruppe") & "")
-                    famZuschlag = CStr(drANZ.Item("famZuschlag") & "")
-                    zulage = CStr(drANZ.Item("zulage") & "")
+                    laufbahn = drANZ.Item("laufBahn") & ""
+                    beso = drANZ.Item("besoldungsGruppe") & ""
+                    famZuschlag = drANZ.Item("famZuschlag") & ""
+                    zulage = drANZ.Item("zulage") & ""
                     ar = 0 : ir = 0 : hr = 0 : stg = 0
                     ' The leading 0 turns an empty betrag into 0. anfBetrag is set only in this
                     ' branch.
@@ -434,15 +424,14 @@ Module planungAnlegen
                     drPers = dtPers.NewRow
                     ' The id is drawn before the row is saved so the persdyn row (persid) and the
                     ' persVek rows can point to it inside the same unsaved batch.
-                    anzP3 = mds.GetNextSeqAccess("Person", True)
-                    drPers.Item("id") = anzP3
-                    posName = "Planung" & anzP4
-                    drPers.Item("persnr") = posName
+                    persId = mds.GetNextSeqAccess("Person", True)
+                    drPers.Item("id") = persId
+                    drPers.Item("persnr") = "Planung" & lfdNr
                     drPers.Item("mid") = plMandantId
-                    drPers.Item("name") = "P" & anzP4
-                    drPers.Item("DatumErstZugang") = DateSerial(ab, 1, 1)
-                    drPers.Item("DatumZusage") = DateSerial(ab, 1, 1)
-                    drPers.Item("DatumAnrBeg") = DateSerial(ab, 1, 1)
+                    drPers.Item("name") = "P" & lfdNr
+                    drPers.Item("DatumErstZugang") = DateSerial(zugangsJahr, 1, 1)
+                    drPers.Item("DatumZusage") = DateSerial(zugangsJahr, 1, 1)
+                    drPers.Item("DatumAnrBeg") = DateSerial(zugangsJahr, 1, 1)
                     Select Case gesch.ToUpper
                         Case "M", "1", "MÄNNLICH"
                             drPers.Item("Geschlecht") = "männlich"
@@ -453,10 +442,10 @@ Module planungAnlegen
                     ' alterX), so entry 2025 with alterX 30 gives 01.07.1995. Because that date
                     ' falls on the 1st, getRentenEintrittsDatum adds no extra month for these
                     ' persons.
-                    drPers.Item("GebDat") = DateSerial(ab - GebJ, 7, 1)
+                    drPers.Item("GebDat") = DateSerial(zugangsJahr - zugangsAlter, 7, 1)
                     drPers.Item("versorgungsart") = persGruppe
-                    drPers.Item("personengruppe") = Trim((CStr("" & drANZ.Item("personengruppe"))))
-                    drPers.Item("RenteAb") = screenToDb(tgt)
+                    drPers.Item("personengruppe") = Trim("" & drANZ.Item("personengruppe"))
+                    drPers.Item("RenteAb") = screenToDb(szRenteAb)
                     drPers.Item("AnzZahlungen") = screenToDb(anzZ)
                     drPers.Item("RgfGehaltErrechnen") = True
                     drPers.Item("Familienzuschlag") = screenToDb(famZuschlag)
@@ -466,8 +455,8 @@ Module planungAnlegen
                     dtPers.Rows.Add(drPers)
                     'Dynamik
                     drDyn = dtDyn.NewRow
-                    drDyn.Item("persid") = anzP3
-                    Select Case CStr(drANZ.Item("recht") & "")
+                    drDyn.Item("persid") = persId
+                    Select Case recht
                         Case "BEA", ""
                             ' Beamte
 
@@ -580,7 +569,7 @@ Module planungAnlegen
                             ' This call must come after ArWert is set, because addVektor reads it
                             ' as the start amount. It also needs the module-level colRG loaded at
                             ' the top of addPersonen, since colRG is cleared at its end.
-                            addVektor(mds, anzP3, drDyn, drPers)
+                            addVektor(mds, persId, drDyn, drPers)
                             ' Only the first row of the vektor template is used. When the template
                             ' is empty, addVektor writes no vector and the Ar dynamics fall back
                             ' to "Keine" defaults.
@@ -647,7 +636,7 @@ Module planungAnlegen
                     End Select
                     drDyn.Item("ArNurAktiver") = False
                     dtDyn.Rows.Add(drDyn)
-                    anzP4 += 1
+                    lfdNr += 1
                 Next
             Next
             mds.Update("person")
@@ -660,7 +649,7 @@ Module planungAnlegen
                 ' This reads the Stichtag that setRG already wrote into the copy, so a scenario
                 ' Stichtag is respected. An empty table throws and ends in the catch below, which
                 ' returns False.
-                Dim sichtagPl As Date = dtPers.Rows(0).Item("Stichtag")
+                Dim stichtagPl As Date = dtPers.Rows(0).Item("Stichtag")
                 ' All persons of the copy are checked, not only the planning persons created
                 ' above.
                 mds.Add("SELECT id, Versorgungsart, Personengruppe, gebdat, renteab FROM Person", "Person", False, Nothing, False)
@@ -672,10 +661,10 @@ Module planungAnlegen
                     Else
                         renteabI = SettingsPlanung.getSysPar("renteab", colRG, "")
                     End If
-                    ab1 = getRentenEintrittsDatum(renteabI, drPers.Item("gebdat"))
+                    rentenBeginn = getRentenEintrittsDatum(renteabI, drPers.Item("gebdat"))
                     ' Persons whose retirement date lies before the valuation date are regrouped
                     ' as receiving benefits. The group name depends on glob_beamt.
-                    If ab1 < sichtagPl Then
+                    If rentenBeginn < stichtagPl Then
                         If glob_beamt Then
                             drPers.Item("Personengruppe") = "Versorgungsempfänger"
                         Else
@@ -698,10 +687,10 @@ Module planungAnlegen
         End Try
     End Function
     Private Sub addVektor(mdsPerson As clsMultiDS, persId As Long, drDyn As DataRow, drPers As DataRow)
-        Dim dtVektor, dtVek As DataTable
-        Dim drVektor, drVek As DataRow
-        Dim ag, ara, bgwert, awz, bgart, anwDynart, anwDynBetrag As String
-        Dim renteab As DateTime
+        Dim dtPersVek, dtVek As DataTable
+        Dim drVektor, drPersVek As DataRow
+        Dim startDatum, begrArt, bgwert, awz, dynWartezeit, anwDynart, anwDynBetrag As String
+        Dim eintrittDatum As DateTime
         Dim anfbetrag As String
         Dim renteae As DateTime
         Dim gebdat As DateTime
@@ -712,17 +701,17 @@ Module planungAnlegen
         If dtVek.Rows.Count = 0 Then Exit Sub
         drVektor = dtVek.Rows(0)
 
-        dtVektor = mdsPerson.DataTable("persVek")
+        dtPersVek = mdsPerson.DataTable("persVek")
         anwDynart = drVektor.Item("ArAnwDynArt") & ""
         anwDynBetrag = drVektor.Item("ArAnwDynBetrag") & ""
-        ara = drVektor.Item("ArBegrArt") & ""
+        begrArt = drVektor.Item("ArBegrArt") & ""
         bgwert = drVektor.Item("ArBegrWert") & ""
         awz = drVektor.Item("ArWartezeit") & ""
-        bgart = drVektor.Item("ArDynWartezeit") & ""
-        ag = drPers.Item("datumErstZugang") & ""
+        dynWartezeit = drVektor.Item("ArDynWartezeit") & ""
+        startDatum = drPers.Item("datumErstZugang") & ""
         gebdat = drPers.Item("gebdat")
         anfbetrag = drDyn.Item("Arwert")
-        renteab = drPers.Item("datumErstZugang")
+        eintrittDatum = drPers.Item("datumErstZugang")
         Dim DatumZ As DateTime = drPers.Item("datumZusage")
 
 
@@ -737,17 +726,17 @@ Module planungAnlegen
             renteAbI = SettingsPlanung.getSysPar("renteab", colRG, "")
         End If
         renteae = getRentenEintrittsDatum(renteAbI, gebdat)
-        vek = vektorBerechnung.doComputeBasisVektor(anfbetrag, ag, gebdat, awz, bgart, anwDynart, anwDynBetrag, _
-                                     renteab, DatumZ, ara, bgwert, renteae, renteAbI, getRentenEintrittsDatum(65, gebdat))
+        vek = vektorBerechnung.doComputeBasisVektor(anfbetrag, startDatum, gebdat, awz, dynWartezeit, anwDynart, anwDynBetrag, _
+                                     eintrittDatum, DatumZ, begrArt, bgwert, renteae, renteAbI, getRentenEintrittsDatum(65, gebdat))
 
         For i As Integer = 1 To 115
-            drVek = dtVektor.NewRow
-            dtVektor.Rows.Add(drVek)
-            drVek.Item("persid") = persId
-            drVek.Item("vektorart") = "Ar"
-            drVek.Item("jahr") = CDate(vek(i, 0)).Year
-            drVek.Item("wert") = vek(i, 1)
-            drVek.Item("datum") = vek(i, 0)
+            drPersVek = dtPersVek.NewRow
+            dtPersVek.Rows.Add(drPersVek)
+            drPersVek.Item("persid") = persId
+            drPersVek.Item("vektorart") = "Ar"
+            drPersVek.Item("jahr") = CDate(vek(i, cjahr)).Year
+            drPersVek.Item("wert") = vek(i, cprozent)
+            drPersVek.Item("datum") = vek(i, cjahr)
         Next
     End Sub
     Private Function getRenteAbmitAnhebung(gebDat As String) As String

@@ -20,7 +20,7 @@ Module planungAuswertung
         For Each dr As DataGridViewRow In grdPlanung.Rows
             ' Only rows with a count or a year are checked, so a row holding only gender or age is
             ' skipped. Concatenating with "" turns Nothing into "".
-            If (("" & dr.Cells(1).Value) & dr.Cells(2).Value).ToString.Trim <> "" Then
+            If ("" & dr.Cells(1).Value & dr.Cells(2).Value).Trim <> "" Then
                 dr.Selected = True
                 anz = CStr(dr.Cells(1).Value)
                 If Not IsNumeric(anz) Then
@@ -80,9 +80,9 @@ Module planungAuswertung
         If sz = "rc" Then
             sz = "s3"
         End If
-        Dim stichjahr As String = getSysPar("stichtag" & sz, "")
-        If Not stichjahr Is Nothing AndAlso stichjahr.Trim <> "" Then
-            Return CDate(stichjahr).Year
+        Dim szStichtag As String = getSysPar("stichtag" & sz, "")
+        If Not szStichtag Is Nothing AndAlso szStichtag.Trim <> "" Then
+            Return CDate(szStichtag).Year
         Else
             If dt Is Nothing Then
                 Return Now().Year - 1
@@ -260,16 +260,16 @@ Module planungAuswertung
         Dim ds As New dsPlanung
         Dim cn As clsConn
         cn = Nothing
-        Dim drRet As DataRow
+        Dim drStichjahr As DataRow
         Dim slash As String
         slash = System.IO.Path.DirectorySeparatorChar
-        Dim dr, drRG, drNew As DataRow
+        Dim dr, drNew As DataRow
         dr = Nothing
         anzJahre = pAnzJahre
         showStichJahr = pShowStichjahr
         Dim dtDSRG As DataTable = ds.Tables("RG")
-        Dim davon As String
-        davon = CStr(System.IO.Path.GetDirectoryName(dbBestand)) & slash
+        Dim szDbPfad As String
+        szDbPfad = System.IO.Path.GetDirectoryName(dbBestand) & slash
         cn = connect(dbBestand)
         If cn Is Nothing Then
             MsgBox("Fehler beim Öffnen der Bestandsdaten '" & dbBestand & "'", MsgBoxStyle.Exclamation, "HPR Planungsbaustein")
@@ -290,22 +290,21 @@ Module planungAuswertung
         ' The s1 file sits in a subfolder named after the Stichtag year. The year comes from the
         ' stichtags1 syspar entry, or else from the base database's Stichtag, or else it is the
         ' previous calendar year.
-        davon = davon & slash & getJahrFromStichtag("s1", dtAllg) & "\s1_" & System.IO.Path.GetFileName(dbBestand)
+        szDbPfad = szDbPfad & slash & getJahrFromStichtag("s1", dtAllg) & "\s1_" & System.IO.Path.GetFileName(dbBestand)
         Dim dt As DataTable = ds.Tables("planung")
-        Dim dv As DataView = ds.Tables("planung").DefaultView
         Dim DTprognose As DataTable
         DTprognose = ds.Tables("prognose")
-        Dim flagTW As Boolean = True
+        Dim ersterEintrag As Boolean = True
         Dim mandantGruppeID As New Dictionary(Of String, String)
         ' If a scenario file is missing, that scenario adds no values and no prognose or RG rows.
-        If My.Computer.FileSystem.FileExists(davon) Then
-            mandantGruppeID = getWhereClause(davon, mandanten, gruppen)
+        If My.Computer.FileSystem.FileExists(szDbPfad) Then
+            mandantGruppeID = getWhereClause(szDbPfad, mandanten, gruppen)
 
             For Each entry As KeyValuePair(Of String, String) In mandantGruppeID
                 Dim Mandant As String = getMandant(entry)
                 Dim Gruppe As String = getGruppe(entry)
                 Try
-                    cn = connect(davon)
+                    cn = connect(szDbPfad)
                     If Not cn Is Nothing Then
                         mds = New clsMultiDS("select Stichtag from RechengrundlagenAllgemein", "RechengrundlagenAllgemein", cn, False, Nothing, True)
                         dtAllg = mds.DataTable("RechengrundlagenAllgemein")
@@ -322,12 +321,12 @@ Module planungAuswertung
                             ' year.
                             mds.Add("select sum(twg) as TWG ,sum(bwg)as BWG, sum(zufTw) as zufTW ,sum(zufBw)as zufBW ,stichtag from perstw where Year(stichtag)=" & getJahrFromStichtag("s1", dtAllg) & getNotArchivedPersons(cn) & entry.Value & " group by stichtag", "perstw", False, Nothing, False)
                             If mds.DataTable("perstw").Rows.Count > 0 Then
-                                drRet = mds.DataTable("perstw").Rows(0)
+                                drStichjahr = mds.DataTable("perstw").Rows(0)
                             Else
-                                drRet = Nothing
+                                drStichjahr = Nothing
                             End If
                         Else
-                            drRet = Nothing
+                            drStichjahr = Nothing
                         End If
                         mds = Nothing
                     End If
@@ -339,17 +338,17 @@ Module planungAuswertung
                 End Try
 
                 Try
-                    If System.IO.File.Exists(davon) Then
-                        cn = connect(davon)
+                    If System.IO.File.Exists(szDbPfad) Then
+                        cn = connect(szDbPfad)
                         If Not cn Is Nothing Then
 
-                            addZuf(cn, dt, ds.planungDiag, "bc", drRet, True, useBW, Mandant, Gruppe, entry.Value)
-                            addZuf(cn, dt, ds.planungDiag, "bc", drRet, False, useBW, Mandant, Gruppe, entry.Value)
-                            addAnzPersonen(cn, dt, drRet, "bc", useBW, Mandant, Gruppe, entry.Value)
+                            addZuf(cn, dt, ds.planungDiag, "bc", drStichjahr, True, useBW, Mandant, Gruppe, entry.Value)
+                            addZuf(cn, dt, ds.planungDiag, "bc", drStichjahr, False, useBW, Mandant, Gruppe, entry.Value)
+                            addAnzPersonen(cn, dt, drStichjahr, "bc", useBW, Mandant, Gruppe, entry.Value)
                             ' Prognose and calculation bases belong to the database, not to a
                             ' client or group, so they are added only on the first entry of each
                             ' scenario.
-                            If flagTW Then
+                            If ersterEintrag Then
                                 addPrognose(cn, DTprognose, "s1")
                                 addRG(cn, dtDSRG, "s1")
                             End If
@@ -364,7 +363,7 @@ Module planungAuswertung
                     End If
                     cn = Nothing
                 End Try
-                If flagTW Then flagTW = False
+                If ersterEintrag Then ersterEintrag = False
             Next
 
         End If
@@ -372,18 +371,16 @@ Module planungAuswertung
 
         ' Example: C:\Daten\bestand.mdb with year 2023 gives C:\Daten\2023\s2_bestand.mdb. Without
         ' a stichtags2 syspar entry the year comes from the base database's Stichtag, as for s1.
-        davon = CStr(System.IO.Path.GetDirectoryName(dbBestand)) & slash & getJahrFromStichtag("s2", dtBestand) & "\s2_" & System.IO.Path.GetFileName(dbBestand)
+        szDbPfad = System.IO.Path.GetDirectoryName(dbBestand) & slash & getJahrFromStichtag("s2", dtBestand) & "\s2_" & System.IO.Path.GetFileName(dbBestand)
 
-        dt = ds.Tables("planung")
-        dv = ds.Tables("planung").DefaultView
-        flagTW = True
-        If My.Computer.FileSystem.FileExists(davon) Then
-            mandantGruppeID = getWhereClause(davon, mandanten, gruppen)
+        ersterEintrag = True
+        If My.Computer.FileSystem.FileExists(szDbPfad) Then
+            mandantGruppeID = getWhereClause(szDbPfad, mandanten, gruppen)
             For Each entry As KeyValuePair(Of String, String) In mandantGruppeID
                 Dim Mandant As String = getMandant(entry)
                 Dim Gruppe As String = getGruppe(entry)
                 Try
-                    cn = connect(davon)
+                    cn = connect(szDbPfad)
                     If Not cn Is Nothing Then
                         mds = New clsMultiDS("select Stichtag from RechengrundlagenAllgemein", "RechengrundlagenAllgemein", cn, False, Nothing, True)
                         dtAllg = mds.DataTable("RechengrundlagenAllgemein")
@@ -397,12 +394,12 @@ Module planungAuswertung
                         If showStichJahr Then
                             mds.Add("select sum(twg) as TWG ,sum(bwg)as BWG, sum(zufTw) as zufTW ,sum(zufBw)as zufBW ,stichtag from perstw where Year(stichtag)=" & getJahrFromStichtag("s2", dtAllg) & getNotArchivedPersons(cn) & entry.Value & " group by stichtag", "perstw", False, Nothing, False)
                             If mds.DataTable("perstw").Rows.Count > 0 Then
-                                drRet = mds.DataTable("perstw").Rows(0)
+                                drStichjahr = mds.DataTable("perstw").Rows(0)
                             Else
-                                drRet = Nothing
+                                drStichjahr = Nothing
                             End If
                         Else
-                            drRet = Nothing
+                            drStichjahr = Nothing
                         End If
                         mds = Nothing
                     End If
@@ -412,14 +409,14 @@ Module planungAuswertung
                 End Try
 
                 Try
-                    If System.IO.File.Exists(davon) Then
-                        cn = connect(davon)
+                    If System.IO.File.Exists(szDbPfad) Then
+                        cn = connect(szDbPfad)
                         If Not cn Is Nothing Then
 
-                            addZuf(cn, dt, ds.planungDiag, "wc", drRet, True, useBW, Mandant, Gruppe, entry.Value)
-                            addZuf(cn, dt, ds.planungDiag, "wc", drRet, False, useBW, Mandant, Gruppe, entry.Value)
-                            addAnzPersonen(cn, dt, drRet, "wc", useBW, Mandant, Gruppe, entry.Value)
-                            If flagTW Then
+                            addZuf(cn, dt, ds.planungDiag, "wc", drStichjahr, True, useBW, Mandant, Gruppe, entry.Value)
+                            addZuf(cn, dt, ds.planungDiag, "wc", drStichjahr, False, useBW, Mandant, Gruppe, entry.Value)
+                            addAnzPersonen(cn, dt, drStichjahr, "wc", useBW, Mandant, Gruppe, entry.Value)
+                            If ersterEintrag Then
                                 addPrognose(cn, DTprognose, "s2")
                                 addRG(cn, dtDSRG, "s2")
                             End If
@@ -434,21 +431,19 @@ Module planungAuswertung
                     End If
                     cn = Nothing
                 End Try
-                If flagTW Then flagTW = False
+                If ersterEintrag Then ersterEintrag = False
             Next
         End If
-        davon = CStr(System.IO.Path.GetDirectoryName(dbBestand)) & slash & getJahrFromStichtag("s3", dtBestand) & "\s3_" & System.IO.Path.GetFileName(dbBestand)
+        szDbPfad = System.IO.Path.GetDirectoryName(dbBestand) & slash & getJahrFromStichtag("s3", dtBestand) & "\s3_" & System.IO.Path.GetFileName(dbBestand)
 
-        dt = ds.Tables("planung")
-        dv = ds.Tables("planung").DefaultView
-        flagTW = True
-        If My.Computer.FileSystem.FileExists(davon) Then
-            mandantGruppeID = getWhereClause(davon, mandanten, gruppen)
+        ersterEintrag = True
+        If My.Computer.FileSystem.FileExists(szDbPfad) Then
+            mandantGruppeID = getWhereClause(szDbPfad, mandanten, gruppen)
             For Each entry As KeyValuePair(Of String, String) In mandantGruppeID
                 Dim Mandant As String = getMandant(entry)
                 Dim Gruppe As String = getGruppe(entry)
                 Try
-                    cn = connect(davon)
+                    cn = connect(szDbPfad)
                     If Not cn Is Nothing Then
                         mds = New clsMultiDS("select Stichtag from RechengrundlagenAllgemein", "RechengrundlagenAllgemein", cn, False, Nothing, True)
                         dtAllg = mds.DataTable("RechengrundlagenAllgemein")
@@ -463,12 +458,12 @@ Module planungAuswertung
                         If showStichJahr Then
                             mds.Add("select sum(twg) as TWG ,sum(bwg)as BWG, sum(zufTw) as zufTW ,sum(zufBw)as zufBW ,stichtag from perstw where Year(stichtag)=" & getJahrFromStichtag("s3", dtAllg) & getNotArchivedPersons(cn) & entry.Value & " group by stichtag", "perstw", False, Nothing, False)
                             If mds.DataTable("perstw").Rows.Count > 0 Then
-                                drRet = mds.DataTable("perstw").Rows(0)
+                                drStichjahr = mds.DataTable("perstw").Rows(0)
                             Else
-                                drRet = Nothing
+                                drStichjahr = Nothing
                             End If
                         Else
-                            drRet = Nothing
+                            drStichjahr = Nothing
                         End If
                         mds = Nothing
                     End If
@@ -478,17 +473,17 @@ Module planungAuswertung
                 End Try
 
                 Try
-                    If System.IO.File.Exists(davon) Then
-                        cn = connect(davon)
+                    If System.IO.File.Exists(szDbPfad) Then
+                        cn = connect(szDbPfad)
                         If Not cn Is Nothing Then
 
                             ' The rc scenario adds leavers before actives. Both calls only add
                             ' into the same columns, so the order does not change the sums.
-                            addZuf(cn, dt, ds.planungDiag, "rc", drRet, False, useBW, Mandant, Gruppe, entry.Value)
+                            addZuf(cn, dt, ds.planungDiag, "rc", drStichjahr, False, useBW, Mandant, Gruppe, entry.Value)
 
-                            addZuf(cn, dt, ds.planungDiag, "rc", drRet, True, useBW, Mandant, Gruppe, entry.Value)
-                            addAnzPersonen(cn, dt, drRet, "rc", useBW, Mandant, Gruppe, entry.Value)
-                            If flagTW Then
+                            addZuf(cn, dt, ds.planungDiag, "rc", drStichjahr, True, useBW, Mandant, Gruppe, entry.Value)
+                            addAnzPersonen(cn, dt, drStichjahr, "rc", useBW, Mandant, Gruppe, entry.Value)
+                            If ersterEintrag Then
                                 addPrognose(cn, DTprognose, "s3")
                                 addRG(cn, dtDSRG, "s3")
                             End If
@@ -503,7 +498,7 @@ Module planungAuswertung
                     End If
                     cn = Nothing
                 End Try
-                If flagTW Then flagTW = False
+                If ersterEintrag Then ersterEintrag = False
             Next
         End If
 
@@ -583,7 +578,7 @@ Module planungAuswertung
         ' client's and group's rows follow one another year by year.
         dv.Sort = "mandant, gruppe, Jahr"
         Dim x As Integer
-        Dim suma10, suma5, wsuma10, wsuma5, bsuma10, bsuma5 As Single
+        Dim rsuma10, rsuma5, wsuma10, wsuma5, bsuma10, bsuma5 As Single
         Try
             ' The averages look forward: row x gets the mean of rows x to x+4 and of rows x to
             ' x+9, when row x+9 belongs to the same client and group. The loop stops at Count-10 so
@@ -591,12 +586,12 @@ Module planungAuswertung
             ' get averages, and with fewer than 10 rows none do.
             For x = 0 To dv.Count - 10
                 If dv.Item(x)("mandant") & "" <> dv.Item(x + 9)("mandant") & "" OrElse dv.Item(x)("gruppe") & "" <> dv.Item(x + 9)("gruppe") & "" Then Continue For
-                suma5 = dv.Item(x)("rc")
-                suma5 = suma5 + dv.Item(x + 1)("rc")
-                suma5 = suma5 + dv.Item(x + 2)("rc")
-                suma5 = suma5 + dv.Item(x + 3)("rc")
-                suma5 = suma5 + dv.Item(x + 4)("rc")
-                dv.Item(x)("rc5") = suma5 / 5
+                rsuma5 = dv.Item(x)("rc")
+                rsuma5 = rsuma5 + dv.Item(x + 1)("rc")
+                rsuma5 = rsuma5 + dv.Item(x + 2)("rc")
+                rsuma5 = rsuma5 + dv.Item(x + 3)("rc")
+                rsuma5 = rsuma5 + dv.Item(x + 4)("rc")
+                dv.Item(x)("rc5") = rsuma5 / 5
                 wsuma5 = dv.Item(x)("wc")
                 wsuma5 = wsuma5 + dv.Item(x + 1)("wc")
                 wsuma5 = wsuma5 + dv.Item(x + 2)("wc")
@@ -611,12 +606,12 @@ Module planungAuswertung
                 dv.Item(x)("bc5") = bsuma5 / 5
                 ' The 10-year sum builds on the 5-year sum of the same rows, so the 5-year block
                 ' must run first.
-                suma10 = suma5 + dv.Item(x + 5)("rc")
-                suma10 = suma10 + dv.Item(x + 6)("rc")
-                suma10 = suma10 + dv.Item(x + 7)("rc")
-                suma10 = suma10 + dv.Item(x + 8)("rc")
-                suma10 = suma10 + dv.Item(x + 9)("rc")
-                dv.Item(x)("rc10") = suma10 / 10
+                rsuma10 = rsuma5 + dv.Item(x + 5)("rc")
+                rsuma10 = rsuma10 + dv.Item(x + 6)("rc")
+                rsuma10 = rsuma10 + dv.Item(x + 7)("rc")
+                rsuma10 = rsuma10 + dv.Item(x + 8)("rc")
+                rsuma10 = rsuma10 + dv.Item(x + 9)("rc")
+                dv.Item(x)("rc10") = rsuma10 / 10
                 wsuma10 = wsuma5 + dv.Item(x + 5)("wc")
                 wsuma10 = wsuma10 + dv.Item(x + 6)("wc")
                 wsuma10 = wsuma10 + dv.Item(x + 7)("wc")
@@ -653,7 +648,7 @@ Module planungAuswertung
         dtDSRG.Rows.Add(drR)
         drR("sz") = sz
         drR("verfahren") = vorlage
-        If vorlage = "EStG Teilwertverfahren" Then
+        If vorlage = vorlageESTGSAVE Then
             ' This procedure uses fixed bases: rate 6, no salary or pension trend and no
             ' fluctuation; flEndAlter and flWert stay unset.
             drR("Rechenzins") = "6"
@@ -722,8 +717,7 @@ Module planungAuswertung
     ''' </summary>
     Private Sub addData(mds As clsMultiDS, table As String, column As String, row As DataRow, item As String)
         Try
-            Dim value As String = "" & mds.DataTable(table).Rows(0)(column)
-            row(item) = value
+            row(item) = "" & mds.DataTable(table).Rows(0)(column)
         Catch ex As Exception
 
         End Try
@@ -779,7 +773,7 @@ Module planungAuswertung
                     End If
                     ' Column lookup by name falls back to a case-insensitive match, so
                     ' "bcanzAktive" resolves to bcAnzAktive.
-                    drRet(sz.ToString & "anzAktive") = dr("PERSID")
+                    drRet(sz & "anzAktive") = dr("PERSID")
                 End If
             Next
             mds = New clsMultiDS("Select count(*) as PERSID,stichtag from perstw inner join person on perstw.persid=person.id where bwg>0 AND year(stichtag) >= " & stichJahr & " AND year(stichtag) < " & (stichJahr + anzJahre) & " AND isanw=False" & getNotArchivedPersons(cn) & where & mandantGruppe & " group by stichtag", "perstw", cn, False, Nothing, True)
@@ -804,7 +798,7 @@ Module planungAuswertung
                     Else
                         drRet = dv(0).Row
                     End If
-                    drRet(sz.ToString & "anzLE") = dr("PERSID")
+                    drRet(sz & "anzLE") = dr("PERSID")
                 End If
             Next
             Return
@@ -825,28 +819,28 @@ Module planungAuswertung
         Dim dtd As DataTable = New clsMultiDS("select Stichtag from RechengrundlagenAllgemein", "RechengrundlagenAllgemein", cn, False, Nothing, True).DataTable("RechengrundlagenAllgemein")
         Dim dv As DataView = dtDSP.DefaultView
         Dim dvDiag As DataView = dtDiag.DefaultView
-        Dim sti As Integer = getJahrFromStichtag(sz, dtd)
+        Dim stichJahr As Integer = getJahrFromStichtag(sz, dtd)
         Dim mds As clsMultiDS
-        Dim Leak As String
+        Dim spaltenSuffix As String
         Dim jahr As Integer
-        Dim ZufAllTW, ZufAllBW As String
+        Dim sqlTWG, sqlZufTW As String
         ' With useBW the TW sums become a constant 0, which forces the BW branch below.
         If useBW Then
-            ZufAllTW = " 0 as TWG"
-            ZufAllBW = " 0 as zufTW"
+            sqlTWG = " 0 as TWG"
+            sqlZufTW = " 0 as zufTW"
         Else
-            ZufAllTW = "sum(twg) as TWG"
-            ZufAllBW = "sum(zufTw) as zufTW"
+            sqlTWG = "sum(twg) as TWG"
+            sqlZufTW = "sum(zufTw) as zufTW"
         End If
         If isAnw Then
             ' isanw=-1 selects the rows that addAnzPersonen reaches with isanw=True, and 0 selects
-            ' the others. The window covers sti to sti+anzJahre-1, so 2023 and 15 give 2023 to
+            ' the others. The window covers stichJahr to stichJahr+anzJahre-1, so 2023 and 15 give 2023 to
             ' 2037.
-            mds = New clsMultiDS("select " & ZufAllTW & " ,sum(bwg)as BWG, " & ZufAllBW & " ,sum(zufBw)as zufBW ,stichtag from perstw where isanw=-1 AND year(stichtag) >= " & sti & " AND year(stichtag) < " & (sti + anzJahre) & " AND not zufBW is null " & getNotArchivedPersons(cn) & where & " group by stichtag", "perstw", cn, False, Nothing, True)
-            Leak = "Aktive"
+            mds = New clsMultiDS("select " & sqlTWG & " ,sum(bwg)as BWG, " & sqlZufTW & " ,sum(zufBw)as zufBW ,stichtag from perstw where isanw=-1 AND year(stichtag) >= " & stichJahr & " AND year(stichtag) < " & (stichJahr + anzJahre) & " AND not zufBW is null " & getNotArchivedPersons(cn) & where & " group by stichtag", "perstw", cn, False, Nothing, True)
+            spaltenSuffix = "Aktive"
         Else
-            mds = New clsMultiDS("select " & ZufAllTW & " ,sum(bwg)as BWG, " & ZufAllBW & ",sum(zufBw)as zufBW ,stichtag from perstw where isanw=0 AND year(stichtag) >= " & sti & " AND year(stichtag) < " & (sti + anzJahre) & " AND not zufBW is null " & getNotArchivedPersons(cn) & where & " group by stichtag", "perstw", cn, False, Nothing, True)
-            Leak = "LE"
+            mds = New clsMultiDS("select " & sqlTWG & " ,sum(bwg)as BWG, " & sqlZufTW & ",sum(zufBw)as zufBW ,stichtag from perstw where isanw=0 AND year(stichtag) >= " & stichJahr & " AND year(stichtag) < " & (stichJahr + anzJahre) & " AND not zufBW is null " & getNotArchivedPersons(cn) & where & " group by stichtag", "perstw", cn, False, Nothing, True)
+            spaltenSuffix = "LE"
         End If
 
         dtd = mds.DataTable("perstw")
@@ -857,7 +851,7 @@ Module planungAuswertung
 
             ' The Stichtag year itself is written only when showStichJahr is set; later years in
             ' the window are always written.
-            If jahr = sti Then
+            If jahr = stichJahr Then
 
                 If showStichJahr Then
                     dv.RowFilter = "jahr=" & jahr & " AND mandant='" & mandant.Replace("'", "''") & "' AND gruppe='" & gruppe.Replace("'", "''") & "'"
@@ -909,7 +903,7 @@ Module planungAuswertung
                     drNew("jahrCSTR") = jahr.ToString()
                     drNewDiag("jahrCSTR") = jahr.ToString()
 
-                    drNew("stichtag") = sti
+                    drNew("stichtag") = stichJahr
                     ' With useBW the query returns 0 as zufTW, so this branch always takes the BW
                     ' values. Otherwise TW values are used unless the year's zufTW sum is null or
                     ' 0, and then BW is the fallback.
@@ -917,18 +911,18 @@ Module planungAuswertung
                         If dr("zufBW") IsNot DBNull.Value Then
                             drNew(sz) = drNew(sz) + dr("zufBW")
                             drNewDiag(sz) = drNewDiag(sz) + dr("zufBW")
-                            drNew(sz & Leak) = drNew(sz & Leak) + dr("zufBW")
+                            drNew(sz & spaltenSuffix) = drNew(sz & spaltenSuffix) + dr("zufBW")
 
                             drNew("rst" & sz) = drNew("rst" & sz) + dr("BWG")
-                            drNew("rst" & sz & Leak) = drNew("rst" & sz & Leak) + dr("BWG")
+                            drNew("rst" & sz & spaltenSuffix) = drNew("rst" & sz & spaltenSuffix) + dr("BWG")
                         End If
                     Else
                         drNew(sz) = drNew(sz) + dr("zufTW")
                         drNewDiag(sz) = drNewDiag(sz) + dr("zufTW")
-                        drNew(sz & Leak) = drNew(sz & Leak) + dr("zufTW")
+                        drNew(sz & spaltenSuffix) = drNew(sz & spaltenSuffix) + dr("zufTW")
 
                         drNew("rst" & sz) = drNew("rst" & sz) + dr("TWG")
-                        drNew("rst" & sz & Leak) = drNew("rst" & sz & Leak) + dr("TWG")
+                        drNew("rst" & sz & spaltenSuffix) = drNew("rst" & sz & spaltenSuffix) + dr("TWG")
                     End If
                     drNew("mandant") = mandant 'Setzen der Mandanten-ID
                     drNewDiag("mandant") = mandant 'Setzen der Mandanten-ID
@@ -982,23 +976,23 @@ Module planungAuswertung
                 drNew("jahrCSTR") = jahr.ToString()
                 drNewDiag("jahrCSTR") = jahr.ToString()
 
-                drNew("stichtag") = sti
+                drNew("stichtag") = stichJahr
                 If dr("zufTW") Is DBNull.Value OrElse dr("zufTW") = 0 Then
                     If dr("zufBW") IsNot DBNull.Value Then
                         drNew(sz) = drNew(sz) + dr("zufBW")
                         drNewDiag(sz) = drNewDiag(sz) + dr("zufBW")
-                        drNew(sz & Leak) = drNew(sz & Leak) + dr("zufBW")
+                        drNew(sz & spaltenSuffix) = drNew(sz & spaltenSuffix) + dr("zufBW")
 
                         drNew("rst" & sz) = drNew("rst" & sz) + dr("BWG")
-                        drNew("rst" & sz & Leak) = drNew("rst" & sz & Leak) + dr("BWG")
+                        drNew("rst" & sz & spaltenSuffix) = drNew("rst" & sz & spaltenSuffix) + dr("BWG")
                     End If
                 Else
                     drNew(sz) = drNew(sz) + dr("zufTW")
                     drNewDiag(sz) = drNewDiag(sz) + dr("zufTW")
-                    drNew(sz & Leak) = drNew(sz & Leak) + dr("zufTW")
+                    drNew(sz & spaltenSuffix) = drNew(sz & spaltenSuffix) + dr("zufTW")
 
                     drNew("rst" & sz) = drNew("rst" & sz) + dr("TWG")
-                    drNew("rst" & sz & Leak) = drNew("rst" & sz & Leak) + dr("TWG")
+                    drNew("rst" & sz & spaltenSuffix) = drNew("rst" & sz & spaltenSuffix) + dr("TWG")
                 End If
                 drNew("mandant") = mandant 'Setzen der Mandanten-ID
                 drNewDiag("mandant") = mandant 'Setzen der Mandanten-ID
@@ -1010,7 +1004,7 @@ Module planungAuswertung
         ' This trim runs on the whole planung table, not only on this client or group, so rows
         ' that earlier calls left for years before this scenario's Stichtag year are removed as
         ' well.
-        dv.RowFilter = "jahr<" & sti
+        dv.RowFilter = "jahr<" & stichJahr
         While dv.Count > 0
             dv.Delete(0)
         End While

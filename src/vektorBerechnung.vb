@@ -22,7 +22,7 @@ Module vektorBerechnung
     ''' divided by the days to the target, and it is 100 from the target year on. Example: 3653 days
     ''' to the target and a row 1827 days in give about 50.01%.
     ''' </summary>
-    Friend Function compute_vektorMNTEL(eintrittDatum As Date, zusageDAtum As Date, startWert As Single, startDatum As Date, zielDatum As String, gebJahr As Integer, anspruchWarteZeit As Integer, dynamikWarteZeit As Integer _
+    Friend Function compute_vektorMNTEL(eintrittDatum As Date, zusageDatum As Date, startWert As Single, startDatum As Date, zielDatum As String, gebJahr As Integer, anspruchWarteZeit As Integer, dynamikWarteZeit As Integer _
      , cmbDynArt As String, dat65 As Date, steigerung As Single) As String(,)
         Dim vektor(116, 3) As String
         Dim diff As Integer
@@ -54,7 +54,7 @@ Module vektorBerechnung
             Case "m/n-tel ab Eintritt"
                 startDatum = eintrittDatum
             Case "m/n-tel ab Zusage"
-                startDatum = zusageDAtum
+                startDatum = zusageDatum
         End Select
         diff = DateDiff(DateInterval.Day, startDatum, CDate(zielDatum))
 
@@ -102,13 +102,12 @@ Module vektorBerechnung
     ''' the cap. Amounts are written only in the start row and from the second year past the target
     ''' onward.
     ''' </summary>
-    Friend Function compute_vektorGehalt(eintrittDatum As Date, zusageDAtum As Date, startWert As Single, startDatum As Date, zielDatum As String _
+    Friend Function compute_vektorGehalt(eintrittDatum As Date, zusageDatum As Date, startWert As Single, startDatum As Date, zielDatum As String _
         , steigerungProz As Single, gebJahr As Integer, anspruchWarteZeit As Integer, dynamikWarteZeit As Integer _
-        , maxAnzahlSteigungen As Integer, maxBetrag As Single, privRenteAb As Single, privGebDat As Date) As String(,)
+        , maxAnzahlSteigerungen As Integer, maxBetrag As Single, privRenteAb As Single, privGebDat As Date) As String(,)
         Dim vektor(116, 3) As String
         Dim thisDate As Date
         Dim first As Boolean = True
-        Dim firstYear As Boolean = True
         Dim Index As Integer
         Dim wartejahre As Integer
         Dim rentenEintrittsDatum As Date = getRentenEintrittsDatum(privRenteAb, privGebDat)
@@ -123,11 +122,11 @@ Module vektorBerechnung
             vektor(Index, cbetrag) = "0"
         Next
 
-        Dim herzGehalt As Single = 100
+        Dim gehaltProzent As Single = 100
         Index = Year(startDatum) - gebJahr
         ' A start year before the birth year or beyond row 116 yields Nothing instead of an array.
         If Index < 0 OrElse Index > 116 Then Return Nothing
-        vektor(Index, cprozent) = herzGehalt
+        vektor(Index, cprozent) = gehaltProzent
         vektor(Index, cbetrag) = startWert
         wartejahre = 0
         ' The loop stops at 115, so row 116 keeps its initial zeros.
@@ -140,30 +139,30 @@ Module vektorBerechnung
                 If wartejahre >= dynamikWarteZeit Then                  'aber erst bei Zielwert(maximal Betrag) aufhören
                     ' A count of -1 means unlimited, because only positive counts are decremented.
                     ' A positive count allows that many increases and then stays at 0.
-                    If maxAnzahlSteigungen <> 0 Then herzGehalt += steigerungProz * 100
-                    If maxAnzahlSteigungen > 0 Then maxAnzahlSteigungen -= 1
+                    If maxAnzahlSteigerungen <> 0 Then gehaltProzent += steigerungProz * 100
+                    If maxAnzahlSteigerungen > 0 Then maxAnzahlSteigerungen -= 1
                     ' A cap of -1 means no cap.
                     If maxBetrag > -1 Then
-                        If herzGehalt > maxBetrag / startWert * 100 Then herzGehalt = maxBetrag / startWert * 100
+                        If gehaltProzent > maxBetrag / startWert * 100 Then gehaltProzent = maxBetrag / startWert * 100
                     End If
                 End If
-                vektor(Index, cprozent) = herzGehalt
+                vektor(Index, cprozent) = gehaltProzent
             Else
                 ' The first year past the target still gets one full increase, and later years
                 ' repeat the last value.
                 If first Then
                     If wartejahre >= dynamikWarteZeit Then                  'aber erst bei Zielwert(maximal Betrag) aufhören
-                        If maxAnzahlSteigungen <> 0 Then herzGehalt += steigerungProz * 100
-                        If maxAnzahlSteigungen > 0 Then maxAnzahlSteigungen -= 1
+                        If maxAnzahlSteigerungen <> 0 Then gehaltProzent += steigerungProz * 100
+                        If maxAnzahlSteigerungen > 0 Then maxAnzahlSteigerungen -= 1
                         If maxBetrag > -1 Then
-                            If herzGehalt > maxBetrag / startWert * 100 Then herzGehalt = maxBetrag / startWert * 100
+                            If gehaltProzent > maxBetrag / startWert * 100 Then gehaltProzent = maxBetrag / startWert * 100
                         End If
                     End If
-                    vektor(Index, cprozent) = herzGehalt
+                    vektor(Index, cprozent) = gehaltProzent
                     first = False
                 Else
-                    vektor(Index, cprozent) = herzGehalt
-                    vektor(Index, cbetrag) = startWert * herzGehalt / 100
+                    vektor(Index, cprozent) = gehaltProzent
+                    vektor(Index, cbetrag) = startWert * gehaltProzent / 100
                 End If
             End If
         Next
@@ -178,8 +177,6 @@ Module vektorBerechnung
             vektor(Index, cprozent) = "0"
             vektor(Index, cbetrag) = "0"
         Next
-        On Error GoTo L0
-L0:
         Return vektor
     End Function
 
@@ -324,15 +321,14 @@ L0:
     ''' Three modes. A nonzero zielWert is turned into a fixed yearly step, a nonzero step adds
     ''' amounts, and otherwise the percentage compounds by steigerungProz.
     ''' </summary>
-    Private Function compute_vektor(eintrittDatum As Date, zusageDAtum As Date, startWert As Single, zielWert As Single, startDatum As Date, zielDatum As String _
+    Private Function compute_vektor(eintrittDatum As Date, zusageDatum As Date, startWert As Single, zielWert As Single, startDatum As Date, zielDatum As String _
              , steigerungProz As Single, steigerungBetrag As Single, gebJahr As Integer, anspruchWarteZeit As Integer, dynamikWarteZeit As Integer _
-             , maxAnzahlSteigungen As Integer, maxBetrag As Single, rentenEintrittsdatum As Date) As String(,)
+             , maxAnzahlSteigerungen As Integer, maxBetrag As Single, rentenEintrittsdatum As Date) As String(,)
         Dim vektor(116, 3) As String
         Dim maxProzent As Single = -1
         Dim zusatzJahre As Single
         Dim thisDate As Date
         Dim first As Boolean = True
-        Dim firstYear As Boolean = True
         Dim Index As Integer
         Dim wartejahre As Integer
         Dim rentenBeginn As Date = rentenEintrittsdatum
@@ -381,7 +377,6 @@ L0:
         ' The cap becomes a percentage of startWert, e.g. 1500 on 1000 gives 150.
         If maxBetrag > -1 Then maxProzent = maxBetrag / startWert * 100
         Dim tempBetrag As Single
-        Dim startBetrag As Single
         If steigerungBetrag <> 0 Then
             tempBetrag = startWert
             Index = Year(startDatum) - gebJahr
@@ -401,8 +396,8 @@ L0:
                 thisDate = vektor(Index, cjahr)
                 If thisDate <= zielDatum Then
                     If wartejahre >= dynamikWarteZeit Then                  'aber erst bei Zielwert(maximal Betrag) aufhören
-                        If maxAnzahlSteigungen <> 0 Then tempBetrag += steigerungBetrag
-                        If maxAnzahlSteigungen > 0 Then maxAnzahlSteigungen -= 1
+                        If maxAnzahlSteigerungen <> 0 Then tempBetrag += steigerungBetrag
+                        If maxAnzahlSteigerungen > 0 Then maxAnzahlSteigerungen -= 1
                         If maxBetrag > -1 Then
                             If tempBetrag > maxBetrag Then tempBetrag = maxBetrag
                         End If
@@ -417,8 +412,8 @@ L0:
                         zusatzJahre = (365 - DateDiff("d", CDate(zielDatum), CDate(vektor(Index, cjahr))) - 1) / 365         'negativ wenn txtzieldatum nach reneeintritt liegt
 
                         If wartejahre >= dynamikWarteZeit Then                  'aber erst bei Zielwert(maximal Betrag) aufhören
-                            If maxAnzahlSteigungen <> 0 Then tempBetrag += steigerungBetrag * zusatzJahre
-                            If maxAnzahlSteigungen > 0 Then maxAnzahlSteigungen -= 1
+                            If maxAnzahlSteigerungen <> 0 Then tempBetrag += steigerungBetrag * zusatzJahre
+                            If maxAnzahlSteigerungen > 0 Then maxAnzahlSteigerungen -= 1
                             If maxBetrag > -1 Then
                                 If tempBetrag > maxBetrag Then tempBetrag = maxBetrag
                             End If
@@ -454,8 +449,8 @@ L0:
                 If thisDate <= zielDatum Then
                     If wartejahre >= dynamikWarteZeit Then                  'aber erst bei Zielwert(maximal Betrag) aufhören
                         ' Compounds the percentage: a rate of 0.03 gives 100, 103, 106.09.
-                        If maxAnzahlSteigungen <> 0 Then tempProzent *= (1 + steigerungProz)
-                        If maxAnzahlSteigungen > 0 Then maxAnzahlSteigungen -= 1
+                        If maxAnzahlSteigerungen <> 0 Then tempProzent *= (1 + steigerungProz)
+                        If maxAnzahlSteigerungen > 0 Then maxAnzahlSteigerungen -= 1
                         If maxProzent > -1 Then
                             If tempProzent > maxProzent Then
                                 tempProzent = maxProzent
@@ -471,8 +466,8 @@ L0:
                         zusatzJahre = (365 - DateDiff("d", rentenBeginn, CDate(vektor(Index, cjahr)))) / 365         'negativ wenn txtzieldatum nach reneeintritt liegt
 
                         If wartejahre >= dynamikWarteZeit Then                  'aber erst bei Zielwert(maximal Betrag) aufhören
-                            If maxAnzahlSteigungen <> 0 Then tempProzent *= (1 + steigerungProz * zusatzJahre)
-                            If maxAnzahlSteigungen > 0 Then maxAnzahlSteigungen -= 1
+                            If maxAnzahlSteigerungen <> 0 Then tempProzent *= (1 + steigerungProz * zusatzJahre)
+                            If maxAnzahlSteigerungen > 0 Then maxAnzahlSteigerungen -= 1
                             If maxProzent > -1 Then
                                 If tempProzent > maxProzent Then
                                     tempProzent = maxProzent
