@@ -152,8 +152,7 @@ Partial Friend Class frmBestand
             ' They were stamped with recht above, so insert can route them.
             personKopieSource = DirectCast(sender.owner.sourcecontrol.datasource.clone, DataTable)
             For Each row As DataGridViewRow In .SelectedRows
-                Dim xrow As DataRow = row.DataBoundItem.row
-                personKopieSource.ImportRow(xrow)
+                personKopieSource.ImportRow(row.DataBoundItem.row)
             Next
         End With
     End Sub
@@ -175,18 +174,18 @@ Partial Friend Class frmBestand
     ''' The person-data tab is never centred. The first Panel tagged "Panel" or "Container" is
     ''' centred. An untagged Panel is searched one level deep for a child tagged "Panel".
     ''' </summary>
-    Friend Sub centerActivePanel(ByVal tabControl1 As TabControl)
-        If tabControl1.SelectedTab.Name = "tabPersonenDaten" Then Return
-        For Each ctl As Control In tabControl1.SelectedTab.Controls
+    Friend Sub centerActivePanel(ByVal tabCtl As TabControl)
+        If tabCtl.SelectedTab.Name = "tabPersonenDaten" Then Return
+        For Each ctl As Control In tabCtl.SelectedTab.Controls
             If TypeOf ctl Is Panel Then
                 If ctl.Tag = "Panel" OrElse ctl.Tag = "Container" Then
-                    centerPanel(ctl, tabControl1)
+                    centerPanel(ctl, tabCtl)
                     Exit For
                 Else
                     If ctl.Name = "tabPersonenDaten" Then Exit For
                     For Each pnl As Control In ctl.Controls
                         If pnl.Tag = "Panel" Then
-                            centerPanel(pnl, tabControl1)
+                            centerPanel(pnl, tabCtl)
                             Return
                         End If
                     Next
@@ -195,14 +194,14 @@ Partial Friend Class frmBestand
         Next
     End Sub
 
-    Private Sub centerPanel(ByVal pnl As Panel, ByVal tabControl1 As TabControl)
+    Private Sub centerPanel(ByVal pnl As Panel, ByVal tabCtl As TabControl)
         Try
             ' Integer division centres the panel, then shifts it up 13 and left 7. Example:
             ' tab height 600 and panel height 400 give Top = 100 - 13 = 87. A panel larger
             ' than the tab control gets a negative position. Any exception is ignored and
             ' leaves the panel where it was.
-            pnl.Top = (tabControl1.Height - pnl.Height) \ 2 - 13
-            pnl.Left = (tabControl1.Width - pnl.Width) \ 2 - 7
+            pnl.Top = (tabCtl.Height - pnl.Height) \ 2 - 13
+            pnl.Left = (tabCtl.Width - pnl.Width) \ 2 - 7
         Catch ex As Exception
 
         End Try
@@ -327,9 +326,9 @@ Partial Friend Class frmBestand
         ' Acts only when exactly one row is selected. The database row is deleted before the
         ' grid row is removed. An id cell that cannot convert to Long throws before anything
         ' is deleted.
-        If CType(dgrPrognose.SelectedRows.Count, Integer) = 1 Then
-            Dim cmdRow As DataGridViewRow = CType(dgrPrognose.SelectedRows.Item(0), DataGridViewRow)
-            Dim id As Long = CType(cmdRow.Cells(cPrognoseId.Name).Value, Long)
+        If dgrPrognose.SelectedRows.Count = 1 Then
+            Dim zeile As DataGridViewRow = dgrPrognose.SelectedRows(0)
+            Dim id As Long = CType(zeile.Cells(cPrognoseId.Name).Value, Long)
             With privConn
                 .CallSQL("DELETE FROM Prognose WHERE id=" & id, True, False)
             End With
@@ -426,31 +425,30 @@ Partial Friend Class frmBestand
     ''' own values.
     ''' </summary>
     Private Sub cmdFuerAlleUebernehmen_Click(sender As Object, e As EventArgs) Handles cmdFuerAlleUebernehmen.Click
-        Dim sourceSzen(3) As String
-        sourceSzen = {"s1", "s2", "s3"}
-        For Each s As String In sourceSzen
-            setSysPar("zinsVers" & s, CStr(txtRGZinsVers.Text))
-            setSysPar("gehaltsTrend" & s, CStr(txtRGBilmogGehaltstrend.Text))
-            setSysPar("rentenTrend" & s, CStr(txtRGBilmogRententrend.Text))
-            setSysPar("RGRenteAb" & s, CStr(txtRGAktEndAlter.Text))
-            setSysPar("bewertungsverfahren" & s, CStr(cmbBewertungsVerfahren.Text))
-            setSysPar("stichtag" & s, CStr(txtRGStichtag.Text))
+        Dim zielSzenarien As String() = {"s1", "s2", "s3"}
+        For Each s As String In zielSzenarien
+            setSysPar("zinsVers" & s, txtRGZinsVers.Text)
+            setSysPar("gehaltsTrend" & s, txtRGBilmogGehaltstrend.Text)
+            setSysPar("rentenTrend" & s, txtRGBilmogRententrend.Text)
+            setSysPar("RGRenteAb" & s, txtRGAktEndAlter.Text)
+            setSysPar("bewertungsverfahren" & s, cmbBewertungsVerfahren.Text)
+            setSysPar("stichtag" & s, txtRGStichtag.Text)
             setSysPar("technRentner" & s, CStr(chkTechnRentner.Checked))
-            setSysPar("flEndAlter" & s, CStr(txtFlukAlter.Text))
-            setSysPar("flWert" & s, CStr(txtFlukWert.Text))
-            setSysPar("FluktuationVariante" & s, CStr(cmbFluktuation.Text))
+            setSysPar("flEndAlter" & s, txtFlukAlter.Text)
+            setSysPar("flWert" & s, txtFlukWert.Text)
+            setSysPar("FluktuationVariante" & s, cmbFluktuation.Text)
             ' Without the state subscription "Bund" is always stored, matching what the load
             ' step shows.
             If glob_haslandesabo Then
-                setSysPar("BundesLand" & s, CStr(cmbRGBundesLand.Text))
+                setSysPar("BundesLand" & s, cmbRGBundesLand.Text)
             Else
                 setSysPar("BundesLand" & s, "Bund")
             End If
-            setSysPar("besTab" & s, CStr(cmbBesTabelle.Text))
+            setSysPar("besTab" & s, cmbBesTabelle.Text)
             ' With the feature off, the stored age shift of each scenario is left untouched.
             If glob_AltersVerschiebung Then
                 ' AltersVerschiebung
-                setSysPar("altersVerschiebung" & s, CStr(txtRgAltersVerschiebung.Text))
+                setSysPar("altersVerschiebung" & s, txtRgAltersVerschiebung.Text)
             End If
         Next
     End Sub

@@ -11,8 +11,6 @@ Imports System.Drawing
 Partial Friend Class frmBestand
     Inherits System.Windows.Forms.Form
 #Enable Warning BC42105 ' Bei der Funktion fehlt ein Rückgabewert.
-#Enable Warning BC42105 ' Bei der Funktion fehlt ein Rückgabewert.
-#Enable Warning BC42105 ' Bei der Funktion fehlt ein Rückgabewert.
 
 #Region "Buttons zum anlegen starten"
 
@@ -93,9 +91,9 @@ Partial Friend Class frmBestand
 
 #Region "Tabcontrol Deselect"
     Private Sub TabControl1_Deselecting(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlCancelEventArgs) Handles tabControl1.Deselecting
-        ' Tab changes are refused unless alllowTabControlDeselect is set; cmdOPTCancel sets it
+        ' Tab changes are refused unless allowTabControlDeselect is set; cmdOPTCancel sets it
         ' only around its own SelectTab.
-        If Not alllowTabControlDeselect Then
+        If Not allowTabControlDeselect Then
             e.Cancel = True
         End If
         ' Leaving tabCRX restores the screen even when the change is cancelled.
@@ -115,9 +113,9 @@ Partial Friend Class frmBestand
         Try
             screenwait(True)
             ' The flag is reset right after the switch so the user still cannot leave tabs freely.
-            alllowTabControlDeselect = True
+            allowTabControlDeselect = True
             Me.tabControl1.SelectTab(Me.tabPersonenDaten)
-            alllowTabControlDeselect = False
+            allowTabControlDeselect = False
         Catch ex As Exception
         End Try
         ' This sits outside Try so the screen is restored even when the switch throws.
@@ -137,7 +135,6 @@ Partial Friend Class frmBestand
                 If .ShowDialog() = Windows.Forms.DialogResult.Cancel Then
                     Exit Sub
                 End If
-                Dim f As String = .FileName
             End With 'ofd
 
             txtDatenbank.Text = ofd.FileName
@@ -198,8 +195,7 @@ Partial Friend Class frmBestand
         End Select
         ' Every setting is stored under its name plus the scenario suffix, e.g. "renteab" & "s2"
         ' gives "renteabs2"; the save routines build the same names.
-        Dim myrenteab As String = getSysPar("renteab" & sz, mysyspar, "")
-        Me.txtPlRenteAb.Text = myrenteab
+        Me.txtPlRenteAb.Text = getSysPar("renteab" & sz, mysyspar, "")
 
         Me.txtPlAnzZahlungen.Text = getSysPar("anzZahlungen" & sz, mysyspar, "")
         Me.txtPlHrWertBeamte.Text = getSysPar("hblSatz" & sz, mysyspar, "")
@@ -288,9 +284,9 @@ Partial Friend Class frmBestand
                 End If
                 ' IsNumeric also accepts fractional text; the Integer conversion rounds it before
                 ' the range check.
-                Dim z As Integer = row.Cells(Me.colPlJahr.Name).Value
+                Dim zugangsJahr As Integer = row.Cells(Me.colPlJahr.Name).Value
                 ' For a current year Y, accepted entry years are Y-1 through Y+25.
-                If z > (Now.Year + 25) Or z < Now.Year - 1 Then
+                If zugangsJahr > (Now.Year + 25) Or zugangsJahr < Now.Year - 1 Then
                     MsgBox("Fehler bei der Eingabe: Zugangsjahr muss zwischen dem letzen Jahr und den nächsten 25 Jahren liegen", vbInformation + vbOKOnly, "NORRERIO Planungsbaustein")
                     row.Selected = True
                     Return False
@@ -313,8 +309,8 @@ Partial Friend Class frmBestand
                     row.Selected = True
                     Return False
                 End If
-                Dim z As Integer = row.Cells(Me.colDYNJahr.Name).Value
-                If z > (Now.Year + 25) Or z < Now.Year - 1 Then
+                Dim zugangsJahr As Integer = row.Cells(Me.colDYNJahr.Name).Value
+                If zugangsJahr > (Now.Year + 25) Or zugangsJahr < Now.Year - 1 Then
                     MsgBox("Fehler bei der Eingabe: Zugangsjahr muss zwischen dem letzen Jahr und den nächsten 25 Jahren liegen", vbInformation + vbOKOnly, "NORRERIO Planungsbaustein")
                     row.Selected = True
                     Return False
@@ -327,16 +323,16 @@ Partial Friend Class frmBestand
     End Function
     Private Sub grdToDB(ByVal sz As String, ByVal recht As String)
         'es wird für das Szenario szenario  der Personenbestand korrigiert
-        Dim mdsZugangBEA As clsMultiDS
-        Dim row_ As DataRow
+        Dim mdsBEA As clsMultiDS
+        Dim dbRow As DataRow
         If recht = "BEA" Then
             ' EndEdit commits a pending cell edit before the grid is read.
             Me.grdPlanungBeamt.EndEdit()
-            mdsZugangBEA = New clsMultiDS("select id,sz,anzahl,jahr,geschl,alterX,besoldungsGruppe,laufBahn,famZuschlag,zulage,Recht,personengruppe,betrag,mandant from zugang where (Recht is null or Recht='BEA') AND sz='" & sz & "'", "zugang", privConn, False, Nothing, True)
+            mdsBEA = New clsMultiDS("select id,sz,anzahl,jahr,geschl,alterX,besoldungsGruppe,laufBahn,famZuschlag,zulage,Recht,personengruppe,betrag,mandant from zugang where (Recht is null or Recht='BEA') AND sz='" & sz & "'", "zugang", privConn, False, Nothing, True)
             ' All entrants of this scenario are marked deleted first, so the grid content replaces
             ' them entirely instead of being merged with what was stored. The Update below deletes
             ' them in one transaction with writing the grid rows, so a failure keeps them stored.
-            For Each stored As DataRow In mdsZugangBEA.DataTable("zugang").Select() : stored.Delete() : Next
+            For Each stored As DataRow In mdsBEA.DataTable("zugang").Select() : stored.Delete() : Next
 
             For Each grdrow As DataGridViewRow In Me.grdPlanungBeamt.Rows
                 ' Rows with an empty Anzahl cell are skipped; "" & turns Nothing and DBNull into
@@ -346,40 +342,40 @@ Partial Friend Class frmBestand
                 Else
                     ' Select leaves out the rows marked deleted above, so the id lookup finds
                     ' none and each kept grid row goes to NewRow.
-                    If Not (Me.grdPlanungBeamt.Rows(grdrow.Index).Cells(Me.colPlID.Name).Value Is System.DBNull.Value) AndAlso Me.grdPlanungBeamt.Rows(grdrow.Index).Cells(Me.colPlID.Name).Value <> 0 AndAlso Not mdsZugangBEA.DataTable("zugang").Rows.Count = 0 Then
-                        Dim zugangrows As DataRow() = mdsZugangBEA.DataTable("zugang").Select("id=" & Me.grdPlanungBeamt.Rows(grdrow.Index).Cells(Me.colPlID.Name).Value)
+                    If Not (Me.grdPlanungBeamt.Rows(grdrow.Index).Cells(Me.colPlID.Name).Value Is System.DBNull.Value) AndAlso Me.grdPlanungBeamt.Rows(grdrow.Index).Cells(Me.colPlID.Name).Value <> 0 AndAlso Not mdsBEA.DataTable("zugang").Rows.Count = 0 Then
+                        Dim zugangrows As DataRow() = mdsBEA.DataTable("zugang").Select("id=" & Me.grdPlanungBeamt.Rows(grdrow.Index).Cells(Me.colPlID.Name).Value)
                         If zugangrows.Length <> 0 Then
-                            row_ = zugangrows(0)
+                            dbRow = zugangrows(0)
                         Else
-                            row_ = mdsZugangBEA.DataTable("zugang").NewRow()
-                            mdsZugangBEA.DataTable("zugang").Rows.Add(row_)
+                            dbRow = mdsBEA.DataTable("zugang").NewRow()
+                            mdsBEA.DataTable("zugang").Rows.Add(dbRow)
                         End If
                     Else
-                        row_ = mdsZugangBEA.DataTable("zugang").NewRow()
-                        mdsZugangBEA.DataTable("zugang").Rows.Add(row_)
+                        dbRow = mdsBEA.DataTable("zugang").NewRow()
+                        mdsBEA.DataTable("zugang").Rows.Add(dbRow)
                     End If
 
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "sz", Me.colCase.Name, sz)
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "anzahl", Me.colPlAnzahl.Name)
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "jahr", Me.colPlJahr.Name)
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "geschl", Me.colPlGeschl.Name, "zuGeschl", "M")
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "alterX", Me.colPlAlter.Name, "zuAlter", "22")
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "besoldungsGruppe", Me.colBesGruppe.Name, "zuBSG", "A10")
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "laufBahn", Me.colLaufbahn.Name, "zuLFB", "mittlerer Dienst bis A09")
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "famZuschlag", Me.colFamZu.Name, "zuFamZu", "verheiratet")
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "zulage", Me.colZulage.Name, "zuZulage", "keine")
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "sz", Me.colCase.Name, sz)
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "anzahl", Me.colPlAnzahl.Name)
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "jahr", Me.colPlJahr.Name)
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "geschl", Me.colPlGeschl.Name, "zuGeschl", "M")
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "alterX", Me.colPlAlter.Name, "zuAlter", "22")
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "besoldungsGruppe", Me.colBesGruppe.Name, "zuBSG", "A10")
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "laufBahn", Me.colLaufbahn.Name, "zuLFB", "mittlerer Dienst bis A09")
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "famZuschlag", Me.colFamZu.Name, "zuFamZu", "verheiratet")
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "zulage", Me.colZulage.Name, "zuZulage", "keine")
                     ' An empty Recht cell is stored as "BEA", so rows saved here never carry a
                     ' null Recht.
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "Recht", Me.colPLRecht.Name, "BEA")
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "personengruppe", Me.colPlPersonengruppe.Name, "zuPersonengruppe", "Aktive(r)")
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "betrag", Me.colPlBetrag.Name, "defBetrag", "0")
-                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), row_, "mandant", colPlMandant.Name, "defMandant", "PlanungsMandant")
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "Recht", Me.colPLRecht.Name, "BEA")
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "personengruppe", Me.colPlPersonengruppe.Name, "zuPersonengruppe", "Aktive(r)")
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "betrag", Me.colPlBetrag.Name, "defBetrag", "0")
+                    fillDT(Me.grdPlanungBeamt.Rows(grdrow.Index), dbRow, "mandant", colPlMandant.Name, "defMandant", "PlanungsMandant")
                 End If
 
             Next
 
             ' The stored rows are deleted and the rows added above are written by this update.
-            mdsZugangBEA.Update("zugang")
+            mdsBEA.Update("zugang")
 
         Else
             Me.grdPlanungDynamik.EndEdit()
@@ -395,28 +391,28 @@ Partial Friend Class frmBestand
                     If Not (Me.grdPlanungDynamik.Rows(grdrow.Index).Cells(Me.colDYNId.Name).Value Is System.DBNull.Value) AndAlso Me.grdPlanungDynamik.Rows(grdrow.Index).Cells(Me.colDYNId.Name).Value <> 0 AndAlso Not mdsDYN.DataTable("zugang").Rows.Count = 0 Then
                         Dim zugangrows As DataRow() = mdsDYN.DataTable("zugang").Select("id=" & Me.grdPlanungDynamik.Rows(grdrow.Index).Cells(Me.colDYNId.Name).Value)
                         If zugangrows.Length <> 0 Then
-                            row_ = zugangrows(0)
+                            dbRow = zugangrows(0)
                         Else
-                            row_ = mdsDYN.DataTable("zugang").NewRow()
-                            mdsDYN.DataTable("zugang").Rows.Add(row_)
+                            dbRow = mdsDYN.DataTable("zugang").NewRow()
+                            mdsDYN.DataTable("zugang").Rows.Add(dbRow)
                         End If
                     Else
-                        row_ = mdsDYN.DataTable("zugang").NewRow()
-                        mdsDYN.DataTable("zugang").Rows.Add(row_)
+                        dbRow = mdsDYN.DataTable("zugang").NewRow()
+                        mdsDYN.DataTable("zugang").Rows.Add(dbRow)
                     End If
 
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "sz", Me.colDYNSz.Name, sz)
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "anzahl", Me.colDYNAnz.Name)
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "jahr", Me.colDYNJahr.Name)
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "geschl", Me.colDYNGeschl.Name, "zuGeschl", "M")
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "alterX", Me.colDYNAlter.Name, "zuAlter", "22")
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "AR", Me.colDYNAR.Name, "0")
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "IR", Me.colDYNIR.Name, "defIR", "100")
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "HR", Me.colDYNHBL.Name, "defHR", "60")
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "STG", Me.colDYNSTG.Name, "defSTG", "0")
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "Recht", Me.colDYNRecht.Name, "DYN")
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "personengruppe", Me.colDYNPersonengruppe.Name, "zuPersonengruppe", "Aktive(r)")
-                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), row_, "mandant", Me.colDYNMandant.Name, "defMandant", "PlanungsMandant")
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), dbRow, "sz", Me.colDYNSz.Name, sz)
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), dbRow, "anzahl", Me.colDYNAnz.Name)
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), dbRow, "jahr", Me.colDYNJahr.Name)
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), dbRow, "geschl", Me.colDYNGeschl.Name, "zuGeschl", "M")
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), dbRow, "alterX", Me.colDYNAlter.Name, "zuAlter", "22")
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), dbRow, "AR", Me.colDYNAR.Name, "0")
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), dbRow, "IR", Me.colDYNIR.Name, "defIR", "100")
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), dbRow, "HR", Me.colDYNHBL.Name, "defHR", "60")
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), dbRow, "STG", Me.colDYNSTG.Name, "defSTG", "0")
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), dbRow, "Recht", Me.colDYNRecht.Name, "DYN")
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), dbRow, "personengruppe", Me.colDYNPersonengruppe.Name, "zuPersonengruppe", "Aktive(r)")
+                    fillDT(Me.grdPlanungDynamik.Rows(grdrow.Index), dbRow, "mandant", Me.colDYNMandant.Name, "defMandant", "PlanungsMandant")
 
                 End If
             Next
@@ -426,30 +422,30 @@ Partial Friend Class frmBestand
 
 
     End Sub
-    Private Sub fillDT(ByVal grd As DataGridViewRow, ByVal row As DataRow, ByVal key As String, ByVal column As String, ByVal sysPar As String, ByVal def As String)
+    Private Sub fillDT(ByVal gridRow As DataGridViewRow, ByVal row As DataRow, ByVal key As String, ByVal column As String, ByVal sysPar As String, ByVal def As String)
         ' DBNull.ToString gives "", so empty database values count as empty; a cell value of
         ' Nothing would throw here.
-        If grd.Cells(column).Value.ToString.Trim = "" Then
+        If gridRow.Cells(column).Value.ToString.Trim = "" Then
             ' An empty cell takes the system parameter named by sysPar, or def when that parameter
             ' is not set.
-            row.Item(key) = getSysPar(sysPar, def).ToString.Trim
+            row.Item(key) = getSysPar(sysPar, def).Trim
         Else
-            row.Item(key) = grd.Cells(column).Value.ToString.Trim
+            row.Item(key) = gridRow.Cells(column).Value.ToString.Trim
         End If
     End Sub
-    Private Sub fillDT(ByVal grd As DataGridViewRow, ByVal row As DataRow, ByVal key As String, ByVal column As String)
-        If grd.Cells(column).Value.ToString.Trim = "" Then
+    Private Sub fillDT(ByVal gridRow As DataGridViewRow, ByVal row As DataRow, ByVal key As String, ByVal column As String)
+        If gridRow.Cells(column).Value.ToString.Trim = "" Then
             ' An empty cell is stored as "", not as DBNull.
             row.Item(key) = ""
         Else
-            row.Item(key) = grd.Cells(column).Value.ToString.Trim
+            row.Item(key) = gridRow.Cells(column).Value.ToString.Trim
         End If
     End Sub
-    Private Sub fillDT(ByVal grd As DataGridViewRow, ByVal row As DataRow, ByVal key As String, ByVal column As String, ByVal value As String)
-        If grd.Cells(column).Value.ToString.Trim = "" Then
+    Private Sub fillDT(ByVal gridRow As DataGridViewRow, ByVal row As DataRow, ByVal key As String, ByVal column As String, ByVal value As String)
+        If gridRow.Cells(column).Value.ToString.Trim = "" Then
             row.Item(key) = value.Trim
         Else
-            row.Item(key) = grd.Cells(column).Value.ToString.Trim
+            row.Item(key) = gridRow.Cells(column).Value.ToString.Trim
         End If
     End Sub
     ''' <summary>
@@ -465,38 +461,38 @@ Partial Friend Class frmBestand
 
         ' Each value goes into vals under the same string added to keys, so it can be found by
         ' that name; adding the same name twice to vals would throw.
-        keys.Add("renteab" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.txtPlRenteAb.Text, "renteab" & sz.ToString)
+        keys.Add("renteab" & sz, Key:=Nothing)
+        vals.Add(Me.txtPlRenteAb.Text, "renteab" & sz)
 
-        keys.Add("anzZahlungen" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.txtPlAnzZahlungen.Text, "anzZahlungen" & sz.ToString)
+        keys.Add("anzZahlungen" & sz, Key:=Nothing)
+        vals.Add(Me.txtPlAnzZahlungen.Text, "anzZahlungen" & sz)
 
-        keys.Add("hblSatz" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.txtPlHrWertBeamte.Text, "hblSatz" & sz.ToString)
+        keys.Add("hblSatz" & sz, Key:=Nothing)
+        vals.Add(Me.txtPlHrWertBeamte.Text, "hblSatz" & sz)
 
-        keys.Add("zinsVers" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.txtRGZinsVers.Text, "zinsVers" & sz.ToString)
+        keys.Add("zinsVers" & sz, Key:=Nothing)
+        vals.Add(Me.txtRGZinsVers.Text, "zinsVers" & sz)
 
-        keys.Add("gehaltsTrend" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.txtRGBilmogGehaltstrend.Text, "gehaltsTrend" & sz.ToString)
-        keys.Add("rentenTrend" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.txtRGBilmogRententrend.Text, "rentenTrend" & sz.ToString)
-        keys.Add("RGRenteAb" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.txtRGAktEndAlter.Text, "RGRenteAb" & sz.ToString)
+        keys.Add("gehaltsTrend" & sz, Key:=Nothing)
+        vals.Add(Me.txtRGBilmogGehaltstrend.Text, "gehaltsTrend" & sz)
+        keys.Add("rentenTrend" & sz, Key:=Nothing)
+        vals.Add(Me.txtRGBilmogRententrend.Text, "rentenTrend" & sz)
+        keys.Add("RGRenteAb" & sz, Key:=Nothing)
+        vals.Add(Me.txtRGAktEndAlter.Text, "RGRenteAb" & sz)
 
-        keys.Add("technRentner" & sz.ToString, Key:=Nothing)
+        keys.Add("technRentner" & sz, Key:=Nothing)
         ' The Boolean is stored here and read back in fillPnlSz with CBool.
-        vals.Add(Me.chkTechnRentner.Checked, "technRentner" & sz.ToString)
+        vals.Add(Me.chkTechnRentner.Checked, "technRentner" & sz)
 
-        keys.Add("stichtag" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.txtRGStichtag.Text, "stichtag" & sz.ToString)
+        keys.Add("stichtag" & sz, Key:=Nothing)
+        vals.Add(Me.txtRGStichtag.Text, "stichtag" & sz)
 
-        keys.Add("bewertungsverfahren" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.cmbBewertungsVerfahren.Text, "bewertungsverfahren" & sz.ToString)
+        keys.Add("bewertungsverfahren" & sz, Key:=Nothing)
+        vals.Add(Me.cmbBewertungsVerfahren.Text, "bewertungsverfahren" & sz)
 
         If glob_AltersVerschiebung Then
-            keys.Add("altersVerschiebung" & sz.ToString, Key:=Nothing)
-            vals.Add(Me.txtRgAltersVerschiebung.Text, "altersVerschiebung" & sz.ToString)
+            keys.Add("altersVerschiebung" & sz, Key:=Nothing)
+            vals.Add(Me.txtRgAltersVerschiebung.Text, "altersVerschiebung" & sz)
         End If
 
         setSysPar(keys, vals)
@@ -506,11 +502,11 @@ Partial Friend Class frmBestand
         Dim vals As New Collection
 
         ' State and Besoldung table are saved separately from the other calculation assumptions.
-        keys.Add("BundesLand" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.cmbRGBundesLand.Text, "BundesLand" & sz.ToString)
+        keys.Add("BundesLand" & sz, Key:=Nothing)
+        vals.Add(Me.cmbRGBundesLand.Text, "BundesLand" & sz)
 
-        keys.Add("besTab" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.cmbBesTabelle.Text, "besTab" & sz.ToString)
+        keys.Add("besTab" & sz, Key:=Nothing)
+        vals.Add(Me.cmbBesTabelle.Text, "besTab" & sz)
 
         setSysPar(keys, vals)
     End Sub
@@ -518,13 +514,13 @@ Partial Friend Class frmBestand
         Dim keys As New Collection
         Dim vals As New Collection
 
-        keys.Add("flEndAlter" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.txtFlukAlter.Text, "flEndAlter" & sz.ToString)
-        keys.Add("flWert" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.txtFlukWert.Text, "flWert" & sz.ToString)
+        keys.Add("flEndAlter" & sz, Key:=Nothing)
+        vals.Add(Me.txtFlukAlter.Text, "flEndAlter" & sz)
+        keys.Add("flWert" & sz, Key:=Nothing)
+        vals.Add(Me.txtFlukWert.Text, "flWert" & sz)
 
-        keys.Add("FluktuationVariante" & sz.ToString, Key:=Nothing)
-        vals.Add(Me.cmbFluktuation.Text, "FluktuationVariante" & sz.ToString)
+        keys.Add("FluktuationVariante" & sz, Key:=Nothing)
+        vals.Add(Me.cmbFluktuation.Text, "FluktuationVariante" & sz)
 
         setSysPar(keys, vals)
     End Sub

@@ -133,7 +133,7 @@ Partial Friend Class frmBestand
 
             ''letzten windowstate 
             Select Case My.Settings.windowstate
-                Case 2
+                Case FormWindowState.Maximized
                     Me.WindowState = FormWindowState.Maximized
             End Select
 
@@ -226,8 +226,8 @@ Partial Friend Class frmBestand
             cmbRGBundesLand.Items.Add("")
             ' Without glob_haslandesabo only "Bund" is offered as a state.
             If glob_haslandesabo Then
-                For Each altbl As Object In PrConst.bundesLand
-                    cmbRGBundesLand.Items.Add(altbl)
+                For Each land As Object In PrConst.bundesLand
+                    cmbRGBundesLand.Items.Add(land)
                 Next
             Else
                 cmbRGBundesLand.Items.Add("Bund")
@@ -416,10 +416,10 @@ Partial Friend Class frmBestand
             StartModulPlanung.checkDatabases(privConn)
 
             ' Verbindung zur hpr5System.mdb aufbauen
-            Dim path2 As String = General.getProgramData & "\Daten\hpr5System.mdb"
-            login = New clsLogin("admin", hppw, "", path2, getProvider(path2), "", False, False)
+            Dim hpr5SystemPath As String = General.getProgramData & "\Daten\hpr5System.mdb"
+            login = New clsLogin("admin", hppw, "", hpr5SystemPath, getProvider(hpr5SystemPath), "", False, False)
             hpr5SystemConn = login.GetConn
-            hpr5SystemConn.Provider = getProvider(path2)
+            hpr5SystemConn.Provider = getProvider(hpr5SystemPath)
             hpr5SystemConn.SetConn(login.GetConnStr)
         Catch ex As Exception
             MsgBox("Fehler in Zeile 487: " + ex.Message, MsgBoxStyle.Information, "HPR Planungsbaustein")
@@ -436,7 +436,7 @@ Partial Friend Class frmBestand
 
     Private Sub fillPnlCRX()
         Dim reportName As String = Nothing
-        Dim dim2 As Integer = 21
+        Dim anzJahre As Integer = 21
 
         ' crx - Dokumente neu übertragen
         If Not System.IO.File.Exists(txtDatenbank.Text) Then
@@ -446,7 +446,7 @@ Partial Friend Class frmBestand
         ' RTF Auswertung aufrufen
         Dim ds As dsPlanung = doAuswertung(txtDatenbank.Text,
                                            txtSzenario1Name.Text, txtSzenario2Name.Text, txtSzenario3Name.Text,
-                                           chkShowStichtag.Checked, dim2, chkUseBw.Checked,
+                                           chkShowStichtag.Checked, anzJahre, chkUseBw.Checked,
                                            chkPersonenGruppen.Checked, chkMandanten.Checked)
         ' doAuswertung returns Nothing when the evaluation could not be produced, and nothing is
         ' shown in that case.
@@ -499,8 +499,8 @@ Partial Friend Class frmBestand
         If dt.Rows.Count = 0 Then
             globJahr = Now().Year - 1
         Else
-            Dim stichtage As Date = CDate(dt.Rows(0).Item("Stichtag"))
-            globJahr = stichtage.Year
+            Dim stichtag As Date = CDate(dt.Rows(0).Item("Stichtag"))
+            globJahr = stichtag.Year
         End If
     End Function
 
@@ -575,11 +575,11 @@ Partial Friend Class frmBestand
                             Else
                                 viewer.setParam(key, d3)
                             End If
-                        Case "glob_beamt".ToUpper
+                        Case "GLOB_BEAMT"
                             viewer.setParam(key, glob_beamt)
                         Case "ISDEMO"
                             viewer.setParam(key, isDemoLizenz)
-                        Case "useBW".ToUpper
+                        Case "USEBW"
                             viewer.setParam(key, chkUseBw.Checked)
                     End Select
                 Next

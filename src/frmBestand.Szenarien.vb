@@ -79,7 +79,7 @@ Partial Friend Class frmBestand
             Throw
         End Try
         ' This runs only when the save above succeeded.
-        SettingsPlanung.setSysPar("vorhPrognosen" & sz.ToString, switchVorhPrognosen(cmbVorhPRognosen.Text))
+        SettingsPlanung.setSysPar("vorhPrognosen" & sz, switchVorhPrognosen(cmbVorhPRognosen.Text))
 	End Sub
 	
 	''' <summary>
@@ -102,7 +102,7 @@ Partial Friend Class frmBestand
 		
 	End Function
 	' Zugang, Rechengrundlagen, Fluktion,Prognose, Bestandstabelle
-	Private Function savePlanungsAnnahmen(Optional ByVal close As Boolean = False) As Boolean
+	Private Function savePlanungsAnnahmen(Optional ByVal beimSchliessen As Boolean = False) As Boolean
 		' per default save sz1 annahmen
 		Dim sz As String = "s1"
 		Try
@@ -115,7 +115,7 @@ Partial Friend Class frmBestand
 				Case tabRC.Name 'rC sz3
 					sz = "s3"
 			End Select
-			If Not close Then
+			If Not beimSchliessen Then
 				If Not plausiSaveSZ(sz) Then
 					Return False
 				End If
@@ -274,7 +274,7 @@ Partial Friend Class frmBestand
 			End If
 			
 			' The flag allows this programmatic tab switch, and Finally resets it.
-			alllowTabControlDeselect = True
+			allowTabControlDeselect = True
 			
 			tabControl1.SelectTab(tabCRX)
 			' Lets the evaluation tab paint before fillPnlCRX runs.
@@ -284,7 +284,7 @@ Partial Friend Class frmBestand
 		Catch ex As Exception
 			MsgBox("Fehler in Zeile 760: " & ex.Message, MsgBoxStyle.Information, "HPR Planungsbaustein")
 		Finally
-			alllowTabControlDeselect = False
+			allowTabControlDeselect = False
 			cmdCRXCancel.Enabled = True
 			screenwait(False)
 		End Try
@@ -295,11 +295,11 @@ Partial Friend Class frmBestand
 		Try
 			screenwait(True)
 			
-			alllowTabControlDeselect = True
+			allowTabControlDeselect = True
 			
 			tabControl1.SelectTab(tabPersonenDaten)
 			
-			alllowTabControlDeselect = False
+			allowTabControlDeselect = False
 			
 		Catch ex As Exception
 			
@@ -386,7 +386,7 @@ Partial Friend Class frmBestand
 	
 	
 	Private Sub mnuSZSichern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSZSichern.Click
-		Dim cnSource As clsConn = Nothing
+		Dim cnBackup As clsConn = Nothing
 		Dim sfd As SaveFileDialog = New SaveFileDialog()
 		Dim login As clsLogin
 		Dim dlgResult As System.Windows.Forms.DialogResult
@@ -427,12 +427,12 @@ Partial Friend Class frmBestand
 		
 		If komprimieren(sfd.FileName, DATA_MDB) Then
 			login = New clsLogin("admin", HPRDB.hppw(), "", sfd.FileName, HPRDB.getProvider(sfd.FileName), "", False, False)
-			cnSource = login.GetConn
-			cnSource.Provider = HPRDB.getProvider(sfd.FileName)
-			cnSource.SetConn(login.GetConnStr)
+			cnBackup = login.GetConn
+			cnBackup.Provider = HPRDB.getProvider(sfd.FileName)
+			cnBackup.SetConn(login.GetConnStr)
 			' The lock table is emptied in the backup only, so the copy does not carry locks taken
 			' in the live database.
-			cnSource.CallSQL("Delete from Sperren", True, False)
+			cnBackup.CallSQL("Delete from Sperren", True, False)
 		End If
 		
 		globFrmBestand.screenwait(False)
@@ -447,17 +447,16 @@ endeGfehler:
         Dim engine As JRO.JetEngine
         Dim pw As String = HPRDB.hppw()
         komprimieren = True
-        On Error GoTo L1
+        On Error GoTo fehlerLoeschen
 
         ' The target is deleted first because CompactDatabase fails when the destination file
         ' already exists.
         If Dir(komprimierteDB) <> "" Then
             Kill(komprimierteDB)
         End If
-        On Error GoTo L0
+        On Error GoTo fehlerKomprimieren
         engine = New JRO.JetEngineClass
 		
-		On Error GoTo L0
         If Not privConn.isClosed Then
             privConn.CloseConn()
             System.GC.Collect()
@@ -468,16 +467,16 @@ endeGfehler:
         engine.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & dataSource & ";Jet OLEDB:Database Password=" & pw, "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & komprimierteDB & ";Jet OLEDB:Database Password=" & pw)
 		
 		Exit Function
-L0: 
+fehlerKomprimieren: 
 		Dim s As String
 		s = "Datenbank kann nicht komprimiert werden"
 		s = s & vbNewLine & "Fehler-Nr: " & Err.Number
 		s = s & vbNewLine & "Beschreibung: " & Err.Description
-        Dim msgResult As MsgBoxResult = MsgBox(s, MsgBoxStyle.Critical, "(10017) DB komprimieren")
+        MsgBox(s, MsgBoxStyle.Critical, "(10017) DB komprimieren")
 		
 		komprimieren = False
 		Exit Function
-L1: 
+fehlerLoeschen: 
         MsgBox("Die vorhandene Datensicherung " & komprimierteDB & " kann nicht gelöscht werden", MsgBoxStyle.Critical, "(10017) DB komprimieren")
 		
 		komprimieren = False
@@ -513,18 +512,18 @@ L1:
 	''' row, or a Wert that is not an integer, fails in the outer Catch with ret 2.
 	''' </summary>
 	Friend Function isHPR5ValidSZDB(ByVal filePath As String) As Collection
-            Dim cnTarget2 As clsConn = Nothing
+            Dim cnTarget As clsConn = Nothing
             Dim mdsTarget As clsMultiDS = Nothing
 
             Dim res As New Collection
 
             Try
                 Dim login As New clsLogin("admin", HPRDB.hppw(), "", filePath, HPRDB.getProvider(filePath), "", False, False)
-                cnTarget2 = login.GetConn
-                cnTarget2.Provider = HPRDB.getProvider(filePath)
-                cnTarget2.SetConn(login.GetConnStr)
+                cnTarget = login.GetConn
+                cnTarget.Provider = HPRDB.getProvider(filePath)
+                cnTarget.SetConn(login.GetConnStr)
                 Try
-                    mdsTarget = New clsMultiDS("Select * from syspar where Code='Release'", "Syspar", cnTarget2, False, Nothing, False)
+                    mdsTarget = New clsMultiDS("Select * from syspar where Code='Release'", "Syspar", cnTarget, False, Nothing, False)
                 Catch ex As Exception
                     If ex.Message.ToLower.IndexOf("syspar") > -1 Then
                         res.Add("", "message")
@@ -544,7 +543,7 @@ L1:
                     Return res
                 End Try
                 Dim dt As DataTable = mdsTarget.DataTable("Syspar")
-                Dim ib As Integer = CInt(dt.Rows(0)("Wert"))
+                Dim releaseNr As Integer = CInt(dt.Rows(0)("Wert"))
                 res.Add(0, "ret")
                 res.Add("", "message")
             Catch ex As Exception

@@ -67,7 +67,7 @@ Partial Friend Class frmBestand
     ''' <summary>
     ''' The default of False applies from construction on, before any data is loaded.
     ''' </summary>
-    Private alllowTabControlDeselect As Boolean = False 'Tab control kann nicht verlassen werden, wenn Daten ungespeichert.
+    Private allowTabControlDeselect As Boolean = False 'Tab control kann nicht verlassen werden, wenn Daten ungespeichert.
 
     ''' <summary>
     ''' Both fields stay Nothing until they are assigned elsewhere in the class. Code that runs
