@@ -10,21 +10,21 @@ Friend Module HPRDB
 
     Friend Function getAccessConn(ByVal pMdb As String) As clsConn
         Dim mdb As String
-        Dim mLogin As clsLogin
+        Dim login As clsLogin
         'strinikey immer vorsehen
         If pMdb.IndexOf(";") > -1 Then
             mdb = General.getIniStrKey(pMdb, "DATA Source", "")
         Else
             mdb = pMdb
         End If
-        mLogin = New clsLogin("admin", HPRDB.hppw, "", mdb, HPRDB.getProvider(mdb), "", False, False)
-        getAccessConn = mLogin.GetConn
+        login = New clsLogin("admin", HPRDB.hppw, "", mdb, HPRDB.getProvider(mdb), "", False, False)
+        getAccessConn = login.GetConn
         getAccessConn.Provider = HPRDB.getProvider(mdb)
-        getAccessConn.SetConn(mLogin.GetConnStr)
+        getAccessConn.SetConn(login.GetConnStr)
     End Function
     Friend Function isHPR6ValidDB(ByVal filePath As String) As Collection
         Dim ret As New Collection
-        Dim wert As Integer
+        Dim release As Integer
         Dim cn As clsConn = Nothing
         Dim data As clsMultiDS = Nothing
         Dim dt As DataTable
@@ -55,8 +55,8 @@ Friend Module HPRDB
             'wenn nicht readonly?
             Try
 
-                Dim ok = cn.CallSQL("UPDATE syspar SET wert='' WHERE code='X'", True, False)
-                If TypeOf ok Is Common.DbException Then
+                Dim result = cn.CallSQL("UPDATE syspar SET wert='' WHERE code='X'", True, False)
+                If TypeOf result Is Common.DbException Then
                     MsgBox("Sie haben keine Schreibrechte auf die Datenbank '" & filePath & "'" & vbCrLf & vbCrLf & "Legen Sie eine neue Datenbank über den Menüpunkt 'Bestand > Neuen Bestand anlegen' an", MsgBoxStyle.Exclamation + MsgBoxStyle.ApplicationModal, "HPR Planungsbaustein")
                 End If
 
@@ -67,15 +67,15 @@ Friend Module HPRDB
 
             End Try
             dt = data.get_DataTable("Syspar")
-            wert = dt.Rows(0).Item("Wert")
+            release = dt.Rows(0).Item("Wert")
 
-            If wert > 139 Then
+            If release > 139 Then
                 ret.Add(0, "ret")
                 ret.Add("", "message")
                 Return ret
 
             End If
-            If wert > 49 Then
+            If release > 49 Then
 
 
                 ret.Add(0, "ret")

@@ -13,11 +13,11 @@ Friend Module Hpr5Kompatibel
         sret = vorlagerg
         Select Case sret
 
-            Case "HGB Anwartschaftsbarwertverfahren", vorlageHGBBilmogSAVE, "HGB Anwartschaftsbarwertverfahren"
+            Case "HGB Anwartschaftsbarwertverfahren", vorlageHGBBilmogSAVE
                 sret = "HGB Anwartschaftsbarwertverfahren"
-            Case vorlageESTGSAVE, vorlageESTGSAVE
+            Case vorlageESTGSAVE
                 sret = vorlageESTGSAVE
-            Case vorlageHGBTeilWertVerfahrenSAVE, vorlageHGBTeilWertVerfahrenSAVE
+            Case vorlageHGBTeilWertVerfahrenSAVE
                 sret = vorlageHGBTeilWertVerfahrenSAVE
             Case "HGB modifiziertes Teilwertverfahren nach Engbroks", vorlageMODTwvSAVE
 
@@ -60,9 +60,7 @@ Friend Module Hpr5Kompatibel
 
     Friend Function getDtVorlagen(ByVal vorlage As String, ByVal cn As clsConn) As DataTable
         Dim MD As New clsMultiDS("Select * from RGVorlagen where vorlage='" & Replace(vorlage, "'", "''") & "'", "RGVorlagen", cn, False, Nothing, False)
-        Dim dt As DataTable = MD.get_DataTable("RGVorlagen")
-
-        Return dt
+        Return MD.get_DataTable("RGVorlagen")
     End Function
     Friend Function getSysParRGAllItems(ByVal vorlagerg As String, ByVal cn As clsConn, ByVal sqlBestand As Integer) As Collection
         Dim coll As Collection = getSysParAllItems(sqlBestand, cn)
@@ -71,7 +69,7 @@ Friend Module Hpr5Kompatibel
         If colRGinVorlagen Is Nothing Then initcolRGinVorlagen()
         Try
             Select Case vorlagerg.ToLower
-                Case "HGB Anwartschaftsbarwertverfahren".ToLower, vorlageESTGSAVE.ToLower, vorlageHGBTeilWertVerfahrenSAVE.ToLower, "HGB modifiziertes Teilwertverfahren nach Engbroks".ToLower, "HGB modifiziertes Teilwertverfahren nach Engbroks".ToLower, "HGB Anwartschaftsbarwertverfahren (PUC)".ToLower, "IFRS (IAS 19) Anwartschaftsbarwertverfahren".ToLower
+                Case "HGB Anwartschaftsbarwertverfahren".ToLower, vorlageESTGSAVE.ToLower, vorlageHGBTeilWertVerfahrenSAVE.ToLower, "HGB modifiziertes Teilwertverfahren nach Engbroks".ToLower, "HGB Anwartschaftsbarwertverfahren (PUC)".ToLower, "IFRS (IAS 19) Anwartschaftsbarwertverfahren".ToLower
                     Dim svorlage As String = AktVorlageText2Save(vorlagerg)
                     dt = getDtVorlagen(svorlage, cn)
                 Case Else
@@ -156,15 +154,15 @@ Friend Module Hpr5Kompatibel
     End Function
     Friend Function AktVorlageText2Save(ByVal vorlagetext As String) As String
         Select Case vorlagetext.ToLower
-            Case "bilmog", "HGB Anwartschaftsbarwertverfahren".ToLower, vorlageHGBBilmogSAVE.ToLower, "HGB Anwartschaftsbarwertverfahren".ToLower, "hgb anwartschaftsbarwertverfahren"
+            Case vorlageHGBBilmogSAVE.ToLower, "HGB Anwartschaftsbarwertverfahren".ToLower
 
                 Return vorlageHGBBilmogSAVE
-            Case vorlageESTGSAVE.ToLower, vorlageESTGSAVE.ToLower
+            Case vorlageESTGSAVE.ToLower
                 Return vorlageESTGSAVE
             Case "HGB modifiziertes Teilwertverfahren nach Engbroks".ToLower, vorlageMODTwvSAVE.ToLower
 
                 Return vorlageMODTwvSAVE
-            Case vorlageHGBTeilWertVerfahrenSAVE.ToLower, vorlageHGBTeilWertVerfahrenSAVE.ToLower
+            Case vorlageHGBTeilWertVerfahrenSAVE.ToLower
                 Return vorlageHGBTeilWertVerfahrenSAVE
             Case "HGB Anwartschaftsbarwertverfahren (PUC)".ToLower
                 Return vorlagePUCSAVE
@@ -181,7 +179,7 @@ Friend Module Hpr5Kompatibel
         Dim coll As New Collection
         Try
 
-            Dim mDs As Planungsbaustein.clsMultiDS
+            Dim mDs As clsMultiDS
             Dim dr As DataRow
             Dim dt As DataTable
 
@@ -192,7 +190,7 @@ Friend Module Hpr5Kompatibel
                 sqlcommand = "SELECT * FROM SYSPAR"
             End If
 
-            mDs = New Planungsbaustein.clsMultiDS(sqlcommand, "SYSPAR", cn, False, Nothing, True)
+            mDs = New clsMultiDS(sqlcommand, "SYSPAR", cn, False, Nothing, True)
             dt = mDs.get_DataTable("SYSPAR")
             For Each dr In dt.Rows
                 Select Case dr("code")

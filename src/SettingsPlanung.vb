@@ -52,7 +52,7 @@ Module SettingsPlanung
             If dv.Count = 0 Then
                 dv.RowFilter = "Code='" & codeRGVorlage & "'"
                 If dv.Count = 0 Then
-                    Return "EStG Teilwertverfahren"
+                    Return vorlageESTGSAVE
                 End If
             End If
 
@@ -65,8 +65,7 @@ Module SettingsPlanung
         End Try
 
         ' Appending "" lets a DBNull value convert to an empty string instead of failing in CStr.
-        Dim aktVorlage = Hpr5Kompatibel.RGVorlage2Show(CStr(dr("Wert") & ""))
-        Return aktVorlage
+        Return Hpr5Kompatibel.RGVorlage2Show(CStr(dr("Wert") & ""))
     End Function
     Friend Function getRechengrundlagenSZDB(cn As clsConn) As Collection
         Dim dsSysParCopy As clsMultiDS
@@ -82,7 +81,7 @@ Module SettingsPlanung
         dtRgVorlagen = dsRgVorlagen.DataTable("RGVorlagen")
 
         ' Must come after dtSysPar is loaded above, because getAktVorlage(Boolean) reads it.
-        Dim key As String = getAktVorlage(False)
+        Dim aktVorlage As String = getAktVorlage(False)
         Dim resCol = Hpr5Kompatibel.getSysParAllItems(-1, cn)
         Try
             If Hpr5Kompatibel.colRGinVorlagen Is Nothing Then
@@ -90,17 +89,17 @@ Module SettingsPlanung
             End If
             ' Matching is case-insensitive, so any casing of the four built-in template names
             ' takes this branch.
-            Select Case key.ToLower
+            Select Case aktVorlage.ToLower
                 Case "HGB Anwartschaftsbarwertverfahren".ToLower,
-                        "EStG Teilwertverfahren".ToLower,
-                        "HGB Teilwertverfahren".ToLower,
+                        vorlageESTGSAVE.ToLower,
+                        vorlageHGBTeilWertVerfahrenSAVE.ToLower,
                         "HGB modifiziertes Teilwertverfahren nach Engbroks".ToLower
                     ' This comparison is case-sensitive, so only the exact spelling is mapped to
                     ' the stored template name "BilMoG".
-                    If key = "HGB Anwartschaftsbarwertverfahren" Then
-                        key = "BilMoG"
+                    If aktVorlage = "HGB Anwartschaftsbarwertverfahren" Then
+                        aktVorlage = vorlageHGBBilmogSAVE
                     End If
-                    drs = dtRgVorlagen.Select("Vorlage='" & key & "'")
+                    drs = dtRgVorlagen.Select("Vorlage='" & aktVorlage & "'")
                     GoTo FillCol
 
                 Case Else
@@ -150,13 +149,11 @@ weiter:
             ElseIf subKey = ".DEFAULT\Software\Qualelio Information GmbH\Pensionsrückstellung V.6.5\Application" Then
                 reg = My.Computer.Registry.Users.OpenSubKey(subKey, True)
             Else
-                keyValue = ""
-                Return keyValue
+                Return ""
             End If
 
             If reg Is Nothing Then
-                keyValue = ""
-                Return keyValue
+                Return ""
             End If
 
             keyValue = CStr(reg.GetValue(key))
@@ -169,7 +166,6 @@ weiter:
 
     Private Sub setRegValue(ByVal subKey As String, ByVal key As String, ByVal value As String)
         Dim reg As Microsoft.Win32.RegistryKey
-        Dim it As Object
 
         Try
             If subKey = "Software\Qualelio Information GmbH\Pensionsrückstellung V.6.5\Application" Then
@@ -191,7 +187,6 @@ weiter:
                 Exit Sub
             End If
 
-            it = reg.GetValue(key)
             reg.SetValue(key, value)
             reg.Close()
 
@@ -202,14 +197,14 @@ weiter:
 
     Friend Function getSysPar(ByVal name As String, Optional ByVal defaultWert As String = "") As String
         Dim dr As DataRow
-        Dim oldState As Boolean
+        Dim wasOpen As Boolean
 
         ' Without a connection the result is "", not defaultWert.
         If privConn Is Nothing Then Return ""
-        oldState = Not privConn.isClosed
+        wasOpen = Not privConn.isClosed
         Try
             ' Quotes in the name are doubled so the name stays one SQL string literal.
-            Dim ds As New clsMultiDS("Select * from Syspar where Code='" & Replace(name, "'", "''") & "'", "Syspar", privConn, False, , oldState)
+            Dim ds As New clsMultiDS("Select * from Syspar where Code='" & Replace(name, "'", "''") & "'", "Syspar", privConn, False, , wasOpen)
             Dim dt As DataTable = ds.DataTable("Syspar")
             If dt.Rows.Count = 0 Then
                 Return defaultWert
@@ -228,8 +223,8 @@ weiter:
 
     Friend Sub setSysPar(ByVal name As String, ByVal param As String)
         Dim dr As DataRow
-        Dim oldState As Boolean
-        oldState = Not privConn.isClosed
+        Dim wasOpen As Boolean
+        wasOpen = Not privConn.isClosed
         Try
             Dim ds As New clsMultiDS("Select * from Syspar where Code='" & Replace(name, "'", "''") & "'", "Syspar", privConn, False, , True)
             ' Truncation to 50 characters happens before Trim. Example: 60 characters with 5
@@ -253,7 +248,7 @@ weiter:
         End Try
         ' The connection is closed only if it was closed on entry, so the caller's connection
         ' state is kept.
-        If Not oldState Then
+        If Not wasOpen Then
             If privConn.isClosed = False Then
                 privConn.CloseConn()
             End If
@@ -309,11 +304,11 @@ weiter:
         Try
             Dim dt As DataTable = ds.DataTable("Syspar")
             dv = dt.DefaultView
-            dv.RowFilter = "Code='aktVorlage60'"
+            dv.RowFilter = "Code='" & codeAktVorlage & "'"
             If dv.Count = 0 Then
                 dv.RowFilter = "Code='" & codeRGVorlage & "'"
                 If dv.Count = 0 Then
-                    Return "EStG Teilwertverfahren"
+                    Return vorlageESTGSAVE
                 End If
             End If
 
@@ -325,8 +320,7 @@ weiter:
 
         ' Returns the stored value unchanged, without the RGVorlage2Show conversion done by the
         ' other overload.
-        Dim aktVorlage = CStr(dr("Wert") & "")
-        Return aktVorlage
+        Return CStr(dr("Wert") & "")
     End Function
 
     Friend Function getSysPar(ByVal name As String, col As Collection, Optional ByVal defaultWert As String = "") As String

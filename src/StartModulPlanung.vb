@@ -205,7 +205,7 @@ Module StartModulPlanung
         Dim outstr As String
         ' Matches the key anywhere in cmdstr. The value starts one character after the key,
         ' skipping a separator, e.g. "a;vorlage=X1;b" with key "vorlage" gives "X1".
-        ipos = InStr(cmdstr, Left(srchstr, srchstr.Length))
+        ipos = InStr(cmdstr, srchstr)
 
         If ipos > 0 Then
             outstr = Mid(cmdstr, ipos + srchstr.Length + 1)
@@ -326,12 +326,12 @@ Module StartModulPlanung
         On Error Resume Next
         Dim dr As DataRow
         Dim dt As DataTable
-        Dim xMultiDS As New clsMultiDS("Select * from sysPar where Code='Release'", "sysPar", privConn)
-        dr = xMultiDS.DataTable("sysPar").Rows(0)
+        Dim mds As New clsMultiDS("Select * from sysPar where Code='Release'", "sysPar", privConn)
+        dr = mds.DataTable("sysPar").Rows(0)
         ' The 1=2 condition returns no rows; only the column list is read to see which columns
         ' exist.
-        xMultiDS.Add("Select * from zugang where 1=2", "zugang")
-        dt = xMultiDS.DataTable("zugang")
+        mds.Add("Select * from zugang where 1=2", "zugang")
+        dt = mds.DataTable("zugang")
         ' A missing Recht column marks the oldest schema: the four rate columns and the vektor
         ' table are added together in that case only.
         If Not dt.Columns.Contains("Recht") Then
@@ -355,26 +355,22 @@ Module StartModulPlanung
             privConn.CallSQL("alter table zugang add mandant char(100) default 'PlanungsMandant'", True)
         End If
         Dim changed As Boolean = False
-        xMultiDS.Add("SELECT * FROM Prognose WHERE 1=2", "Prognose")
-        dt = xMultiDS.DataTable("Prognose")
+        mds.Add("SELECT * FROM Prognose WHERE 1=2", "Prognose")
+        dt = mds.DataTable("Prognose")
         If Not dt.Columns.Contains("gueltig") Then
-            Dim sql = "ALTER TABLE Prognose ADD gueltig smalldatetime"
-            privConn.CallSQL(sql, True, True)
+            privConn.CallSQL("ALTER TABLE Prognose ADD gueltig smalldatetime", True, True)
             changed = True
         End If
         If Not dt.Columns.Contains("abStichtag") Then
-            Dim sql = "ALTER TABLE Prognose ADD abStichtag bit"
-            privConn.CallSQL(sql, True, True)
+            privConn.CallSQL("ALTER TABLE Prognose ADD abStichtag bit", True, True)
             changed = True
         End If
         If Not dt.Columns.Contains("aktive") Then
-            Dim sql = "ALTER TABLE Prognose ADD aktive bit"
-            privConn.CallSQL(sql, True, True)
+            privConn.CallSQL("ALTER TABLE Prognose ADD aktive bit", True, True)
             changed = True
         End If
         If Not dt.Columns.Contains("la") Then
-            Dim sql = "ALTER TABLE Prognose ADD la bit"
-            privConn.CallSQL(sql, True, True)
+            privConn.CallSQL("ALTER TABLE Prognose ADD la bit", True, True)
             changed = True
         End If
 
@@ -382,19 +378,15 @@ Module StartModulPlanung
         ' abStichtag from the prognoseSttagHandling setting, gueltig copied from stichtag.
         If changed Then
             If SettingsPlanung.getSysPar("prognoseSttagHandling", "") = "alle angegebenen Erhöhungen werden ab dem Berechnungsstichtag verwendet" Then
-                Dim sql = "UPDATE Prognose set abStichtag =1"
-                privConn.CallSQL(sql, True, True)
+                privConn.CallSQL("UPDATE Prognose set abStichtag =1", True, True)
             Else
-                Dim sql = "UPDATE Prognose set abStichtag =0"
-                privConn.CallSQL(sql, True, True)
+                privConn.CallSQL("UPDATE Prognose set abStichtag =0", True, True)
             End If
             privConn.CallSQL("UPDATE prognose set gueltig=stichtag", True, True)
             If SettingsPlanung.getSysPar("prognoseSttagHandling", "") = "alle angegebenen Erhöhungen werden ab dem Berechnungsstichtag verwendet" Then
-                Dim sql = "UPDATE Prognose set abStichtag =1"
-                privConn.CallSQL(sql, True, True)
+                privConn.CallSQL("UPDATE Prognose set abStichtag =1", True, True)
             Else
-                Dim sql = "UPDATE Prognose set abStichtag =0"
-                privConn.CallSQL(sql, True, True)
+                privConn.CallSQL("UPDATE Prognose set abStichtag =0", True, True)
             End If
             privConn.CallSQL("UPDATE prognose set gueltig=stichtag", True, True)
             ' wert is joined into the SQL without quotes, so the PrognoseLaDyn setting has to hold

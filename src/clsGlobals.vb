@@ -77,15 +77,15 @@ Module General
         If isEntwUmgebung Then
             Return My.Computer.FileSystem.CurrentDirectory
         End If
-        Dim tmp As System.IO.FileInfo, path, allUsers As String, version = "6.5"
+        Dim hprDir As System.IO.FileInfo, path, allUsers As String, version = "6.5"
         allUsers = My.Computer.FileSystem.SpecialDirectories.AllUsersApplicationData
         ' Goes two levels above the all-users application data folder; FileInfo.FullName turns the
         ' ".." parts into a plain absolute path.
-        tmp = New System.IO.FileInfo(allUsers & "/../../HPR Pensionsrückstellung")
-        If Not My.Computer.FileSystem.DirectoryExists(tmp.FullName) Then
-            My.Computer.FileSystem.CreateDirectory(tmp.FullName)
+        hprDir = New System.IO.FileInfo(allUsers & "/../../HPR Pensionsrückstellung")
+        If Not My.Computer.FileSystem.DirectoryExists(hprDir.FullName) Then
+            My.Computer.FileSystem.CreateDirectory(hprDir.FullName)
         End If
-        path = tmp.FullName & System.IO.Path.DirectorySeparatorChar & version
+        path = hprDir.FullName & System.IO.Path.DirectorySeparatorChar & version
         If Not My.Computer.FileSystem.DirectoryExists(path) Then
             My.Computer.FileSystem.CreateDirectory(path)
         End If
