@@ -52,7 +52,6 @@ Module DBInfo
         Dim table As DataTable
         Dim dv As DataView
         Dim strSQL As String
-        Dim exc As Exception
 
         If hpr5Conn Is Nothing Then Exit Sub
         If (hpr5Conn.server = HPRDB.serverTyp.ACCESS) Then Exit Sub
@@ -66,20 +65,20 @@ Module DBInfo
             ' value without reloading.
             If dv.Count > 0 Then
                 row = dv(0).Row
-                row.Item("Wert") = param.Trim
+                row.Item("Wert") = param
                 strSQL = "UPDATE DBInfo set wert='" & param.Replace("'", "''") & "' WHERE code='" & name.Replace("'", "''") & "'"
                 hpr5Conn.CallSQL(strSQL, True, False)
             Else
                 row = table.NewRow
-                row.Item("Wert") = param.Trim
-                row.Item("Code") = name.Trim
+                row.Item("Wert") = param
+                row.Item("Code") = name
                 table.Rows.Add(row)
                 strSQL = "INSERT INTO DBInfo (code,wert) VALUES ('" & name.Replace("'", "''") & "' ,'" & param.Replace("'", "''") & "')"
                 hpr5Conn.CallSQL(strSQL, True, False)
             End If
             ' Clears the filter so the shared DefaultView shows all rows again.
             dv.RowFilter = ""
-        Catch exc
+        Catch exc As Exception
             'klar, dass hier mal ein null-wert kommen kann
         End Try
     End Sub
@@ -95,9 +94,9 @@ Module DBInfo
         ' yet.
         SQLBestand = CInt(getDBInfo(hpr5Conn.getAnmeldeName & ".SQLBestand", "-1"))
         If SQLBestand = -1 Then
-            Dim rc = hpr5Conn.CallSQL("SELECT max(id)" & " FROM SQLBESTAND", True, False)
+            Dim maxId = hpr5Conn.CallSQL("SELECT max(id)" & " FROM SQLBESTAND", True, False)
             ' On an empty SQLBESTAND, max(id) is NULL and -1 is returned.
-            If Not IsDBNull(rc) Then Return CInt(rc)
+            If Not IsDBNull(maxId) Then Return CInt(maxId)
         End If
         Return SQLBestand
 

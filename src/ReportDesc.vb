@@ -18,8 +18,8 @@ Module ReportDesc
     End Sub
 
     Friend Function getReports(ebene As String) As Collection
-        Dim aCol As New Collection
-        Dim vsTL As String
+        Dim titles As New Collection
+        Dim prefix As String
 
         If colReports Is Nothing Then
             ' With an empty path the reports are read from crx_lib itself rather than from a
@@ -38,44 +38,44 @@ Module ReportDesc
                     If r.aktiv Then
                         Select Case ebene
                             Case "Bestand", "Mandant"
-                                If Not aCol.Contains(r.Beschreibung) Then
+                                If Not titles.Contains(r.Beschreibung) Then
                                     If r.visible Then
                                         ' Builds the prefix from the file name, for example
                                         ' "HPR502E.rpt" becomes "502E" and "HPR539 neu.rpt"
                                         ' becomes "539". Only ".rpt" and ".RPT" are removed, so
                                         ' ".Rpt" would stay in the prefix.
-                                        vsTL = r.fileName.Replace("HPR", "").Replace(".rpt", "").Replace(".RPT", "")
-                                        If vsTL.IndexOf(" ") > -1 Then
-                                            vsTL = vsTL.Substring(0, vsTL.IndexOf(" "))
+                                        prefix = r.fileName.Replace("HPR", "").Replace(".rpt", "").Replace(".RPT", "")
+                                        If prefix.IndexOf(" ") > -1 Then
+                                            prefix = prefix.Substring(0, prefix.IndexOf(" "))
                                         End If
                                         ' A second report with the same number prefix and title
                                         ' gets an extra space after "|" to make its key unique. A
                                         ' third such report throws, and the empty Catch drops it.
-                                        If aCol.Contains(vsTL & " |" & r.Beschreibung) Then
+                                        If titles.Contains(prefix & " |" & r.Beschreibung) Then
                                             Try
-                                                addColSortet(aCol, vsTL & " | " & r.Beschreibung)
+                                                addColSorted(titles, prefix & " | " & r.Beschreibung)
                                             Catch ex As Exception
                                             End Try
                                         Else
-                                            addColSortet(aCol, vsTL & " |" & r.Beschreibung)
+                                            addColSorted(titles, prefix & " |" & r.Beschreibung)
                                         End If
                                     End If
                                 End If
                             Case Else
                                 If r.ebene = ebene Then
-                                    If Not aCol.Contains(r.Beschreibung) Then
+                                    If Not titles.Contains(r.Beschreibung) Then
                                         If r.visible Then
-                                            vsTL = r.fileName.Replace("HPR", "").Replace(".rpt", "").Replace(".RPT", "")
-                                            If vsTL.IndexOf(" ") > -1 Then
-                                                vsTL = vsTL.Substring(0, vsTL.IndexOf(" "))
+                                            prefix = r.fileName.Replace("HPR", "").Replace(".rpt", "").Replace(".RPT", "")
+                                            If prefix.IndexOf(" ") > -1 Then
+                                                prefix = prefix.Substring(0, prefix.IndexOf(" "))
                                             End If
-                                            If aCol.Contains(vsTL & " |" & r.Beschreibung) Then
+                                            If titles.Contains(prefix & " |" & r.Beschreibung) Then
                                                 Try
-                                                    addColSortet(aCol, vsTL & " | " & r.Beschreibung)
+                                                    addColSorted(titles, prefix & " | " & r.Beschreibung)
                                                 Catch ex As Exception
                                                 End Try
                                             Else
-                                                addColSortet(aCol, vsTL & " |" & r.Beschreibung)
+                                                addColSorted(titles, prefix & " |" & r.Beschreibung)
                                             End If
                                         End If
                                     End If
@@ -84,7 +84,7 @@ Module ReportDesc
                     End If
                 End If
             Next
-            Return aCol
+            Return titles
         End If
         For i = 1 To colReports.Count
             Dim r As reportsDesc = colReports(i)
@@ -93,19 +93,19 @@ Module ReportDesc
                     ' In this loop, reports whose ebene is "Server" are never listed.
                     If r.ebene <> "Server" Then
                         If r.ebene >= ebene Then
-                            If Not aCol.Contains(r.Beschreibung) Then
+                            If Not titles.Contains(r.Beschreibung) Then
                                 If r.visible Then
-                                    vsTL = r.fileName.Replace("HPR", "").Replace(".rpt", "").Replace(".RPT", "")
-                                    If vsTL.IndexOf(" ") > -1 Then
-                                        vsTL = vsTL.Substring(0, vsTL.IndexOf(" "))
+                                    prefix = r.fileName.Replace("HPR", "").Replace(".rpt", "").Replace(".RPT", "")
+                                    If prefix.IndexOf(" ") > -1 Then
+                                        prefix = prefix.Substring(0, prefix.IndexOf(" "))
                                     End If
-                                    If aCol.Contains(vsTL & " |" & r.Beschreibung) Then
+                                    If titles.Contains(prefix & " |" & r.Beschreibung) Then
                                         Try
-                                            addColSortet(aCol, vsTL & " | " & r.Beschreibung)
+                                            addColSorted(titles, prefix & " | " & r.Beschreibung)
                                         Catch ex As Exception
                                         End Try
                                     Else
-                                        addColSortet(aCol, vsTL & " |" & r.Beschreibung)
+                                        addColSorted(titles, prefix & " |" & r.Beschreibung)
                                     End If
                                 End If
                             End If
@@ -115,14 +115,14 @@ Module ReportDesc
             End If
         Next
 
-        Return aCol
+        Return titles
     End Function
 
     ''' <summary>
     ''' Inserts text so the list stays sorted by the part after the first "|", and uses the whole
     ''' text as the key. A duplicate key throws ArgumentException.
     ''' </summary>
-    Private Sub addColSortet(ByVal col As Collection, ByVal text As String)
+    Private Sub addColSorted(ByVal col As Collection, ByVal text As String)
         If col.Count = 0 Then
             col.Add(text, text)
         Else
@@ -131,7 +131,7 @@ Module ReportDesc
                 ' The new entry goes before the first entry whose title part is equal to or
                 ' greater than its own, so equal titles keep their arrival order. For example,
                 ' "|Bilanz" goes before "|Rente".
-                If col.Item(i).ToString.Substring(col.Item(i).ToString.IndexOf("|") + 1).CompareTo(text.Substring(text.ToString.IndexOf("|") + 1)) > -1 Then
+                If col.Item(i).ToString.Substring(col.Item(i).ToString.IndexOf("|") + 1).CompareTo(text.Substring(text.IndexOf("|") + 1)) > -1 Then
                     Exit For
                 End If
             Next
@@ -146,7 +146,7 @@ Module ReportDesc
 
     Private Sub readReportDesc4Doku()
         Dim reportFile As String
-        Dim x As ParameterField
+        Dim param As ParameterField
         Dim crp As New ReportDocument
         Dim myReportsDesc As reportsDesc
 
@@ -180,8 +180,8 @@ Module ReportDesc
                             s.Write(myReportsDesc.ebene & " - ")
                             s.Write(vbTab)
                             If crp.ParameterFields.Count > 0 Then
-                                For Each x In crp.ParameterFields
-                                    s.Write(x.ParameterFieldName & ";")
+                                For Each param In crp.ParameterFields
+                                    s.Write(param.ParameterFieldName & ";")
                                 Next
                             End If
                         End If
@@ -206,8 +206,8 @@ Module ReportDesc
         Dim myReportsDesc As reportsDesc
         Dim crp As New ReportDocument
 
-        Dim s As String()
-        Dim d As String()
+        Dim reportFiles As String()
+        Dim cacheEntries As String()
 
         ' Collapses the double backslash that appears when path is empty. For example, crx_lib &
         ' "\" & "" & "\" ends up as crx_lib & "\". The first character stays, so a share path
@@ -216,12 +216,12 @@ Module ReportDesc
         Dim i As Integer
         Dim _hpr603 As Boolean = False
 
-        Dim a As String
-        Dim b As Boolean
-        Dim tarif As String
+        Dim reportPath As String
+        Dim visible As Boolean
+        Dim reportFile As String
         ' Files in this list are never added by the folder scan below. HPR503 is therefore reached
         ' only through the fixed title mapping in getReportFileFromTitle.
-        Dim myName As String = "hpr503.rpt;gutatext0.rpt;gutatext1.rpt;"
+        Dim excludedFiles As String = "hpr503.rpt;gutatext0.rpt;gutatext1.rpt;"
         ' The list is reset before the folder check. A missing folder leaves an empty collection
         ' rather than Nothing, so the lazy loaders do not retry.
         colReports = New Collection
@@ -230,47 +230,47 @@ Module ReportDesc
             Exit Sub
         End If
         If planungAnlegen.globFrmBestand IsNot Nothing Then planungAnlegen.globFrmBestand.StatusStripInfo.Text = "Lade Drucklisten..."
-        s = IO.Directory.GetFiles(reportsDir, "*.rpt")
+        reportFiles = IO.Directory.GetFiles(reportsDir, "*.rpt")
         Dim indexLen = reportsDir.Length
         Try
             ' The cache holds entries separated by ";" with fields separated by "|", written by
             ' saveReportDesc: file|title|aktiv|ebene|headLine|visible|subject. A title containing
             ' ";" or "|" would split the entry wrongly.
-            d = My.Settings.ReportsDesc.Split(";")
-            For i = 0 To d.Length - 1
+            cacheEntries = My.Settings.ReportsDesc.Split(";")
+            For i = 0 To cacheEntries.Length - 1
                 Application.DoEvents()
                 myReportsDesc = New reportsDesc()
                 ' Entries of five characters or fewer are skipped. This includes the empty piece
                 ' after the final ";".
-                If d(i).Length > 5 Then
-                    Dim dd() As String = d(i).Split("|")
-                    If dd(0).ToLower = "hpr603.rpt" Then _hpr603 = True
-                    If dd(1).Equals("ergebnis reduziert", StringComparison.CurrentCultureIgnoreCase) Then
+                If cacheEntries(i).Length > 5 Then
+                    Dim fields() As String = cacheEntries(i).Split("|")
+                    If fields(0).ToLower = "hpr603.rpt" Then _hpr603 = True
+                    If fields(1).Equals("ergebnis reduziert", StringComparison.CurrentCultureIgnoreCase) Then
                         Continue For
                     End If
-                    myReportsDesc.fileName = dd(0)
+                    myReportsDesc.fileName = fields(0)
                     'Prüfen, ob der Report im Verzeichnis noch steht.
                     gefunden = False
                     ' Only cached entries whose file is still in the folder are kept. The full
                     ' paths are compared case-insensitively.
-                    For Each a In s
+                    For Each reportPath In reportFiles
                         'Schaue nach, ob der Report noch da ist.
-                        If String.Compare(reportsDir & myReportsDesc.fileName, a, True) = 0 Then
+                        If String.Compare(reportsDir & myReportsDesc.fileName, reportPath, True) = 0 Then
                             gefunden = True
                             Exit For
                         End If
                     Next
                     'Wenn der Report gefunden wurde, wird vorbereitet, um ihn anzuzeigen.
                     If gefunden Then
-                        myReportsDesc.Beschreibung = dd(1)
+                        myReportsDesc.Beschreibung = fields(1)
                         ' The cached "True"/"False" text is converted late. Any other value throws
                         ' into the outer Catch, which ends the whole load before saveReportDesc
                         ' runs.
-                        myReportsDesc.aktiv = dd(2)
-                        myReportsDesc.ebene = dd(3)
-                        If dd.Length > 4 Then
+                        myReportsDesc.aktiv = fields(2)
+                        myReportsDesc.ebene = fields(3)
+                        If fields.Length > 4 Then
                             Try
-                                myReportsDesc.headLine = dd(4)
+                                myReportsDesc.headLine = fields(4)
                             Catch ex As Exception
                             End Try
                         End If
@@ -353,15 +353,15 @@ Module ReportDesc
                                 myReportsDesc.visible = True
 
                             Case "HPR548.RPT"
-                                If dd.Length > 5 Then
-                                    myReportsDesc.visible = dd(5)
+                                If fields.Length > 5 Then
+                                    myReportsDesc.visible = fields(5)
                                 Else
                                     myReportsDesc.visible = glob_beamt
                                 End If
 
                             Case Else
-                                If dd.Length > 5 Then
-                                    myReportsDesc.visible = dd(5)
+                                If fields.Length > 5 Then
+                                    myReportsDesc.visible = fields(5)
                                 Else
                                     myReportsDesc.visible = True
                                 End If
@@ -372,61 +372,61 @@ Module ReportDesc
             Next i
 
             ' Second pass: picks up report files that have no surviving cache entry.
-            For Each a In s
+            For Each reportPath In reportFiles
 
-                tarif = a.ToString.Substring(indexLen)
+                reportFile = reportPath.Substring(indexLen)
                 gefunden = False
                 Application.DoEvents()
                 For Each myReportsDesc In colReports
                     ' A file counts as known when its name ends with a cached file name, compared
                     ' case-insensitively.
-                    If tarif.ToLower.EndsWith(myReportsDesc.fileName.ToLower) Then
+                    If reportFile.ToLower.EndsWith(myReportsDesc.fileName.ToLower) Then
                         gefunden = True
                         Exit For
                     End If
                 Next
                 If Not gefunden Then
                     ' Files ending in "b.rpt" and HPRSUB files are never listed on their own.
-                    If tarif.ToLower.EndsWith("b.rpt") Then
+                    If reportFile.ToLower.EndsWith("b.rpt") Then
                         Continue For
                     End If
                     Application.DoEvents()
-                    If tarif.ToUpper.IndexOf("HPRSUB") > -1 Then Continue For
-                    If myName.IndexOf(tarif.ToLower & ";") > -1 Then Continue For
+                    If reportFile.ToUpper.IndexOf("HPRSUB") > -1 Then Continue For
+                    If excludedFiles.IndexOf(reportFile.ToLower & ";") > -1 Then Continue For
                     Try
-                        If planungAnlegen.globFrmBestand IsNot Nothing Then planungAnlegen.globFrmBestand.StatusStripInfo.Text = "Prüfe " & tarif
+                        If planungAnlegen.globFrmBestand IsNot Nothing Then planungAnlegen.globFrmBestand.StatusStripInfo.Text = "Prüfe " & reportFile
                         ' Loading each report is slow. Once the list is saved, the next start
                         ' finds these files in the cache and skips loading them.
-                        crp.Load(reportsDir & tarif)
+                        crp.Load(reportsDir & reportFile)
                         With crp.SummaryInfo
                             If .ReportTitle IsNot Nothing AndAlso .ReportTitle.Length > 0 Then
-                                b = True
+                                visible = True
                                 ' The report subject decides visibility for newly found reports.
                                 ' "Produktaufteilung" is always hidden, and any other subject is
                                 ' hidden under glob_NurAtz or glob_NurJubi.
                                 Select Case .ReportSubject
-                                    Case "Produktaufteilung" : b = False
-                                    Case "Gutachten" : If Not option_gutachten Then b = False
-                                    Case "ATZ" : If Not glob_atz Then b = False
-                                    Case "Jubi" : If Not glob_Jubilaeum Then b = False
-                                    Case "Beihilfe" : If Not glob_beih Then b = False
+                                    Case "Produktaufteilung" : visible = False
+                                    Case "Gutachten" : If Not option_gutachten Then visible = False
+                                    Case "ATZ" : If Not glob_atz Then visible = False
+                                    Case "Jubi" : If Not glob_Jubilaeum Then visible = False
+                                    Case "Beihilfe" : If Not glob_beih Then visible = False
 
                                     Case Else
                                         If glob_NurAtz Or glob_NurJubi Then
-                                            b = False
+                                            visible = False
                                         End If
                                 End Select
                                 myReportsDesc = New reportsDesc()
-                                Dim index As Integer = tarif.LastIndexOf("\")
+                                Dim index As Integer = reportFile.LastIndexOf("\")
                                 If index > -1 Then
-                                    myReportsDesc.fileName = tarif.Substring(index + 1)
+                                    myReportsDesc.fileName = reportFile.Substring(index + 1)
                                 Else
-                                    myReportsDesc.fileName = tarif
+                                    myReportsDesc.fileName = reportFile
                                 End If
                                 myReportsDesc.aktiv = True
                                 myReportsDesc.ebene = .KeywordsInReport
                                 myReportsDesc.Beschreibung = .ReportTitle
-                                myReportsDesc.visible = b
+                                myReportsDesc.visible = visible
                                 myReportsDesc.subject = .ReportSubject
                                 colReports.Add(myReportsDesc)
                             End If

@@ -9,7 +9,7 @@ Friend Module ReportsVersioning
     ''' </summary>
     Friend Sub checkVersion(ByVal repName As String, ByVal reportDocument As CrystalDecisions.CrystalReports.Engine.ReportDocument, ByVal msgText As String)
         Try
-            Dim strVersion As String, strAntwort As String
+            Dim strVersion As String, meldung As String
             strVersion = getReportVersion(reportDocument)
             If strVersion = "" Then
                 Exit Sub
@@ -21,9 +21,9 @@ Friend Module ReportsVersioning
             ' saveReportVersioning.
             If colReportsVersioning.Contains(repName.ToUpper) Then
                 If strVersion <> colReportsVersioning(repName.ToUpper) Then
-                    strAntwort = msgText & vbNewLine & vbNewLine & "Die Aktualisierung ist ggf. nicht vollständig durchgeführt worden!"
-                    strAntwort &= vbNewLine & vbNewLine & "Gefunden Version " & strVersion & "  Erwartete Version " & colReportsVersioning(repName.ToUpper)
-                    MsgBox(strAntwort, MsgBoxStyle.Information, "NORRERIO Planungsbaustein")
+                    meldung = msgText & vbNewLine & vbNewLine & "Die Aktualisierung ist ggf. nicht vollständig durchgeführt worden!"
+                    meldung &= vbNewLine & vbNewLine & "Gefunden Version " & strVersion & "  Erwartete Version " & colReportsVersioning(repName.ToUpper)
+                    MsgBox(meldung, MsgBoxStyle.Information, "NORRERIO Planungsbaustein")
                     globFrmBestand.StatusStripInfo.Text = msgText & " Die Aktualisierung ist ggf. nicht vollständig durchgeführt worden!"
                 End If
             End If
@@ -32,21 +32,19 @@ Friend Module ReportsVersioning
     End Sub
 
     Private Sub fillColReportsVersioning()
-        Dim strvar1() As String
+        Dim parts() As String
         Dim reportsVersions() As String
         Dim i As Integer
-        Dim reportVersion As String
         colReportsVersioning = New Collection
-        reportVersion = version.reportsVersionen
-        reportsVersions = reportVersion.Split(";"c)
+        reportsVersions = version.reportsVersionen.Split(";"c)
         For i = 0 To reportsVersions.Length - 1
             ' Each entry is "FILENAME,version". The comma must come after the second character,
             ' and the name must be longer than four characters, e.g. "A.RPT".
             If reportsVersions(i).IndexOf(",") > 1 Then
-                strvar1 = reportsVersions(i).Split(","c)
-                If strvar1(1).Length > 0 And strvar1(0).Length > 4 Then
+                parts = reportsVersions(i).Split(","c)
+                If parts(1).Length > 0 And parts(0).Length > 4 Then
                     ' The version is the item and the file name is the key.
-                    colReportsVersioning.Add(strvar1(1).Trim(), strvar1(0).Trim())
+                    colReportsVersioning.Add(parts(1).Trim(), parts(0).Trim())
                 End If
             End If
         Next
@@ -55,7 +53,7 @@ Friend Module ReportsVersioning
         ' The version stamp is kept in the report's Author summary field. Any failure reads as no
         ' version.
         Try
-            Return CStr(reportDocument.SummaryInfo.ReportAuthor.ToString).Trim
+            Return reportDocument.SummaryInfo.ReportAuthor.Trim
         Catch ex As Exception
         End Try
         Return ""
@@ -66,7 +64,7 @@ Friend Module ReportsVersioning
     ''' </summary>
     Friend Sub saveReportVersioning(ByVal reportFilesPath As String)
 
-        Dim strVersion As String
+        Dim fileName As String
         Dim idx As Integer
         Dim deltaDir As Integer
         Using reportDocument As New CrystalDecisions.CrystalReports.Engine.ReportDocument
@@ -77,7 +75,7 @@ Friend Module ReportsVersioning
 
             Dim filesRpt() As String = IO.Directory.GetFiles(reportFilesPath, "*.rpt")
             deltaDir = reportFilesPath.Length
-            Dim strTmp As String
+            Dim reportVersion As String
             ' The path is relative to the working directory. The file is overwritten and written in
             ' the system ANSI code page.
             Using versionWriter As New IO.StreamWriter("../../version.vb", False, System.Text.Encoding.Default)
@@ -87,22 +85,22 @@ Friend Module ReportsVersioning
                     .Write("    Friend reportsVersionen As String = " & Chr(34))
 
                     For idx = 0 To filesRpt.Length - 1
-                        strVersion = filesRpt(idx).Substring(deltaDir)
+                        fileName = filesRpt(idx).Substring(deltaDir)
                         Application.DoEvents()
                         ' Files ending in "b.rpt" and names containing "HPRSUB" get no entry.
-                        If Not strVersion.ToLower.EndsWith("b.rpt") Then
+                        If Not fileName.ToLower.EndsWith("b.rpt") Then
                             Application.DoEvents()
-                            If strVersion.ToUpper.IndexOf("HPRSUB") > -1 Then
+                            If fileName.ToUpper.IndexOf("HPRSUB") > -1 Then
 
                             Else
-                                globFrmBestand.StatusStripInfo.Text = "Versioniere " & strVersion
-                                reportDocument.Load(reportFilesPath & strVersion)
+                                globFrmBestand.StatusStripInfo.Text = "Versioniere " & fileName
+                                reportDocument.Load(reportFilesPath & fileName)
                                 Try
-                                    strTmp = getReportVersion(reportDocument)
-                                    If strTmp <> "" Then
+                                    reportVersion = getReportVersion(reportDocument)
+                                    If reportVersion <> "" Then
                                         ' A stamp must not contain ';', ',' or a double quote. These
                                         ' delimit the entries and the string literal.
-                                        .Write(strVersion.ToUpper & "," & strTmp & ";")
+                                        .Write(fileName.ToUpper & "," & reportVersion & ";")
                                     End If
                                 Catch ex As Exception
                                 End Try

@@ -89,7 +89,6 @@ Module rechengrundlagen
     ''' neither table are ignored.
     ''' </summary>
     Friend Sub setSysParAusSupport(code As String, wert As String, bewertungsverfahren As String)
-        Dim leerVerfahren As String = ""
         Try
             If dtRG.Columns.Contains(code) Then
                 Dim drTmp As DataRow = getDrRg(bewertungsverfahren)
@@ -272,9 +271,7 @@ Module rechengrundlagen
         Catch ex As Exception
             ' Fallback: reload the table and match rows by Bewertungsverfahren. This copies every
             ' column except id (any casing), so database keys stay unchanged.
-            Dim SQL As String
-            SQL = "select * from Rechengrundlagen"
-            Dim mds As New clsMultiDS(SQL, "Rechengrundlagen", norrerio5Conn)
+            Dim mds As New clsMultiDS("select * from Rechengrundlagen", "Rechengrundlagen", norrerio5Conn)
             Dim dt As DataTable = mds.DataTable("Rechengrundlagen")
             Dim dv As DataView = mds.DataTable("Rechengrundlagen").DefaultView
             Dim dr As DataRow
@@ -301,9 +298,7 @@ Module rechengrundlagen
         Try
             mdsVorlagen.Update(dtRGa.TableName)
         Catch ex As Exception
-            Dim SQL As String
-            SQL = "select * from RechengrundlagenAllgemein"
-            Dim mds As New clsMultiDS(SQL, "RechengrundlagenAllgemein", norrerio5Conn)
+            Dim mds As New clsMultiDS("select * from RechengrundlagenAllgemein", "RechengrundlagenAllgemein", norrerio5Conn)
             Dim dt As DataTable = mds.DataTable("RechengrundlagenAllgemein")
             Dim drTmp As DataRow
             If dt.Rows.Count = 0 Then
