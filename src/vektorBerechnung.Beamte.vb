@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports planungsbaustein.PrAllg
 Imports planungsbaustein.planungAnlegen
 
-Module vektorBerechnung2
+Partial Module vektorBerechnung
     ''' <summary>
     ''' Always returns Nothing, whatever the arguments, so callers must handle a Nothing result.
     ''' </summary>
