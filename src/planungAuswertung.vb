@@ -834,8 +834,8 @@ Module planungAuswertung
         End If
         If isAnw Then
             ' isanw=-1 selects the rows that addAnzPersonen reaches with isanw=True, and 0 selects
-            ' the others. The window covers stichJahr to stichJahr+anzJahre-1, so 2023 and 15 give 2023 to
-            ' 2037.
+            ' the others. The window covers stichJahr to stichJahr+anzJahre-1, so 2023 and 15 give
+            ' 2023 to 2037.
             mds = New clsMultiDS("select " & sqlTWG & " ,sum(bwg)as BWG, " & sqlZufTW & " ,sum(zufBw)as zufBW ,stichtag from perstw where isanw=-1 AND year(stichtag) >= " & stichJahr & " AND year(stichtag) < " & (stichJahr + anzJahre) & " AND not zufBW is null " & getNotArchivedPersons(cn) & where & " group by stichtag", "perstw", cn, False, Nothing, True)
             spaltenSuffix = "Aktive"
         Else

@@ -491,8 +491,9 @@ Module vektorBerechnung
             vektor(Index, cprozent) = "0"
             vektor(Index, cbetrag) = "0"
         Next
-        ' Any runtime error in the backfill jumps to L0 and returns the array as filled so far.
-        On Error GoTo L0
+        ' Any runtime error in the backfill jumps to fehlerRueckfuellung and returns the array as
+        ' filled so far.
+        On Error GoTo fehlerRueckfuellung
         ' Without a waiting period, years before the start are filled backwards down to row 0,
         ' each from the row after it. Rows dated before eintrittDatum get 0.
         If anspruchWarteZeit = 0 Then
@@ -535,7 +536,7 @@ Module vektorBerechnung
                 End If
             Next
         End If
-L0:
+fehlerRueckfuellung:
         Return vektor
     End Function
 End Module
